@@ -1,0 +1,70 @@
+Namespace BelroVik
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LinksList As System.Windows.Forms.ListBox
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Private WithEvents ToolStrip_ConnectionStatus As System.Windows.Forms.ToolStripStatusLabel
+    Private WithEvents ToolStrip_MessageBar As System.Windows.Forms.ToolStripStatusLabel
+    Private WithEvents ToolStrip_ProgressBar As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents TableLayoutPanel8 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Combo_ZoneRunTimeSelect As System.Windows.Forms.ComboBox
+    Private WithEvents Label_EZRainFirmware1 As System.Windows.Forms.Label
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents tabPLC As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents SetPLCTime As System.Windows.Forms.Button
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents PLCAddress As System.Windows.Forms.TextBox
+    Friend WithEvents SetPLCLocation As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents SetPLCLatitude As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents SetPLCLongitude As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents tabEZBridgeTimers As System.Windows.Forms.TabPage
+    Friend WithEvents tabEZBridgeMacros As System.Windows.Forms.TabPage
+    Friend WithEvents TabControl5 As System.Windows.Forms.TabControl
+    Friend WithEvents tabPLCAdministration As System.Windows.Forms.TabPage
+    Friend WithEvents tabPLCTimers As System.Windows.Forms.TabPage
+    Private WithEvents PictureBox8 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox31 As System.Windows.Forms.GroupBox
+    Friend WithEvents EZBridgeListTimers As System.Windows.Forms.Button
+    Friend WithEvents EZBridgeDeleteTimer As System.Windows.Forms.Button
+    Friend WithEvents EZBridgeAddTimer As System.Windows.Forms.Button
+    Friend WithEvents GroupBox32 As System.Windows.Forms.GroupBox
+    Friend WithEvents ListMacros As System.Windows.Forms.Button
+    Friend WithEvents DeleteMacro As System.Windows.Forms.Button
+    Friend WithEvents MacroList As System.Windows.Forms.ListBox
+    Friend WithEvents MacroWindowEndMinute As System.Windows.Forms.NumericUpDown
+    Friend WithEvents MacroWindowEndHour As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label89 As System.Windows.Forms.Label
+    Friend WithEvents Label90 As System.Windows.Forms.Label
+    Friend WithEvents MacroTuesday As System.Windows.Forms.CheckBox
+    Friend WithEvents MacroWednesday As System.Windows.Forms.CheckBox
+    Friend WithEvents MacroThursday As System.Windows.Forms.CheckBox
+    Friend WithEvents AddMacro As System.Windows.Forms.Button
+    Friend WithEvents MacroFriday As System.Windows.Forms.CheckBox
+    Friend WithEvents MacroMonday As System.Windows.Forms.CheckBox
+    Friend WithEvents MacroSaturday As System.Windows.Forms.CheckBox
+    Friend WithEvents MacroSunday As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents PLCListTimers As System.Windows.Forms.Button
+    Friend WithEvents PLCDeleteTimer As System.Windows.Forms.Button
+    Friend WithEvents PLCTimerList As System.Windows.Forms.ListBox
+    Friend WithEvents PLCTimerDeviceAction As System.Windows.Forms.ComboBox
+    Friend WithEvents PLCTimerDeviceType As System.Windows.Forms.ComboBox
+    Friend WithEvents PLCTimerMinute As System.Windows.Forms.NumericUpDown
+    Friend WithEvents PLCTimerHour As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents PLCTimerTuesday As System.Windows.Forms.CheckBox
+    Friend WithEvents PLCTimerWednesday As System.Windows.Forms.CheckBox
+    Friend WithEvents PLCTimerThursday As System.Windows.Forms.CheckBox
+    Friend WithEvents PLCAddTimer As System.Windows.Forms.Button
+    Friend WithEvents PLCTimerFriday As System.Windows.Forms.CheckBox
+    Friend WithEvents PLCTimerMonday As System.Windows.Forms.CheckBox
+    Friend WithEvents PLCTimerSaturday As System.Windows.Forms.CheckBox
+    Friend WithEvents PLCTimerSunday As System.Windows.Forms.CheckBox
+End Class
+End Namespace

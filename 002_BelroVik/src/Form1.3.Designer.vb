@@ -1,0 +1,73 @@
+Namespace BelroVik
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents PictureBox10 As System.Windows.Forms.PictureBox
+    Private WithEvents PictureBox11 As System.Windows.Forms.PictureBox
+    Private WithEvents PictureBox12 As System.Windows.Forms.PictureBox
+    Friend WithEvents TabConnect As System.Windows.Forms.TabPage
+    Friend WithEvents CheckBox_RememberPassword As System.Windows.Forms.CheckBox
+    Friend WithEvents label75 As System.Windows.Forms.Label
+    Friend WithEvents Field_Password2 As System.Windows.Forms.TextBox
+    Friend WithEvents label76 As System.Windows.Forms.Label
+    Friend WithEvents Field_Password1 As System.Windows.Forms.TextBox
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label84 As System.Windows.Forms.Label
+    Friend WithEvents Button_ConnecttoCommDevice As System.Windows.Forms.Button
+    Friend WithEvents groupBox30 As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents TextBox9 As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents TextBox10 As System.Windows.Forms.TextBox
+    Friend WithEvents Button_FindEZBridge As System.Windows.Forms.Button
+    Private WithEvents label80 As System.Windows.Forms.Label
+    Private WithEvents Field_EZBridgePort As System.Windows.Forms.TextBox
+    Private WithEvents label81 As System.Windows.Forms.Label
+    Private WithEvents Field_EZBridgeIP As System.Windows.Forms.TextBox
+    Friend WithEvents MacroAnytime As System.Windows.Forms.RadioButton
+    Friend WithEvents MacroWindow As System.Windows.Forms.RadioButton
+    Friend WithEvents MacroResponderDelayMinute As System.Windows.Forms.NumericUpDown
+    Friend WithEvents MacroResponderDelayHour As System.Windows.Forms.NumericUpDown
+    Friend WithEvents MacroActorAction As System.Windows.Forms.ComboBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents MacroWindowStartMinute As System.Windows.Forms.NumericUpDown
+    Friend WithEvents MacroWindowStartHour As System.Windows.Forms.NumericUpDown
+    Friend WithEvents MacroSunriseM As System.Windows.Forms.RadioButton
+    Friend WithEvents MacroRTMinute As System.Windows.Forms.NumericUpDown
+    Friend WithEvents MacroRTHour As System.Windows.Forms.NumericUpDown
+    Friend WithEvents MacroSunriseP As System.Windows.Forms.RadioButton
+    Friend WithEvents Label87 As System.Windows.Forms.Label
+    Private WithEvents PictureBox13 As System.Windows.Forms.PictureBox
+    Private WithEvents PictureBox9 As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ComboBox3 As System.Windows.Forms.ComboBox
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents GetPLCFirmware As System.Windows.Forms.Button
+    Friend WithEvents CompTimeforPLC As System.Windows.Forms.Label
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents Label92 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label93 As System.Windows.Forms.Label
+    Friend WithEvents PLCTimeValue As System.Windows.Forms.Label
+    Friend WithEvents GetPLCTime As System.Windows.Forms.Button
+    Friend WithEvents PLCGetSunrise As System.Windows.Forms.Button
+    Friend WithEvents PLCGetSunset As System.Windows.Forms.Button
+    Friend WithEvents PLCLookupAddress As System.Windows.Forms.Button
+    Friend WithEvents Label94 As System.Windows.Forms.Label
+    Friend WithEvents PLCTimerDeviceID As System.Windows.Forms.TextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents PLCSunsetM As System.Windows.Forms.RadioButton
+    Friend WithEvents PLCSunsetP As System.Windows.Forms.RadioButton
+    Friend WithEvents PLCSunriseM As System.Windows.Forms.RadioButton
+    Friend WithEvents PLCSunriseP As System.Windows.Forms.RadioButton
+    Friend WithEvents PLCTimerRSMinutes As System.Windows.Forms.NumericUpDown
+    Friend WithEvents PLCTimerTime As System.Windows.Forms.RadioButton
+    Friend WithEvents Label95 As System.Windows.Forms.Label
+    Friend WithEvents EZBridgeCompTime As System.Windows.Forms.Label
+    Friend WithEvents EZBridgeTimerSunsetM As System.Windows.Forms.RadioButton
+    Friend WithEvents EZBridgeTimerSunsetP As System.Windows.Forms.RadioButton
+    Friend WithEvents EZBridgeTimerSunriseM As System.Windows.Forms.RadioButton
+    Friend WithEvents EZBridgeTimerSunriseP As System.Windows.Forms.RadioButton
+End Class
+End Namespace

@@ -1,0 +1,71 @@
+Namespace BelroVik
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents EZBridgeTimerRTMinute As System.Windows.Forms.NumericUpDown
+    Friend WithEvents EZBridgeTimerAbs As System.Windows.Forms.RadioButton
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents EZBridgeTimerDeviceID As System.Windows.Forms.TextBox
+    Friend WithEvents EZBridgeTimerDeviceAction As System.Windows.Forms.ComboBox
+    Friend WithEvents EZBridgeTimerDeviceType As System.Windows.Forms.ComboBox
+    Friend WithEvents EZBridgeTimerAbsMinute As System.Windows.Forms.NumericUpDown
+    Friend WithEvents EZBridgeTimerAbsHour As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label77 As System.Windows.Forms.Label
+    Friend WithEvents Label85 As System.Windows.Forms.Label
+    Friend WithEvents Label86 As System.Windows.Forms.Label
+    Friend WithEvents EZBridgeTimerTuesday As System.Windows.Forms.CheckBox
+    Friend WithEvents EZBridgeTimerWednesday As System.Windows.Forms.CheckBox
+    Friend WithEvents EZBridgeTimerThursday As System.Windows.Forms.CheckBox
+    Friend WithEvents EZBridgeTimerFriday As System.Windows.Forms.CheckBox
+    Friend WithEvents EZBridgeTimerMonday As System.Windows.Forms.CheckBox
+    Friend WithEvents EZBridgeTimerSaturday As System.Windows.Forms.CheckBox
+    Friend WithEvents EZBridgeTimerSunday As System.Windows.Forms.CheckBox
+    Friend WithEvents MacroActorType As System.Windows.Forms.ComboBox
+    Friend WithEvents MacroSunsetM As System.Windows.Forms.RadioButton
+    Friend WithEvents MacroSunsetP As System.Windows.Forms.RadioButton
+    Friend WithEvents MacroActorID As System.Windows.Forms.TextBox
+    Friend WithEvents Label88 As System.Windows.Forms.Label
+    Friend WithEvents Label97 As System.Windows.Forms.Label
+    Friend WithEvents MacroResponderAction As System.Windows.Forms.ComboBox
+    Friend WithEvents Label96 As System.Windows.Forms.Label
+    Friend WithEvents MacroResponderType As System.Windows.Forms.ComboBox
+    Friend WithEvents MacroResponderID As System.Windows.Forms.TextBox
+    Friend WithEvents EZBridgeTimerRTHour As System.Windows.Forms.NumericUpDown
+    Friend WithEvents MacroResponderDelaySecond As System.Windows.Forms.NumericUpDown
+    Friend WithEvents MacroWindowM As System.Windows.Forms.CheckBox
+    Friend WithEvents MacroWindowP As System.Windows.Forms.CheckBox
+    Private WithEvents LabelEZIOFirmware1 As System.Windows.Forms.Label
+    Friend WithEvents UsePLC As System.Windows.Forms.RadioButton
+    Friend WithEvents UseEZBridge As System.Windows.Forms.RadioButton
+    Friend WithEvents tabAdvanced As System.Windows.Forms.TabPage
+    Friend WithEvents TabControl6 As System.Windows.Forms.TabControl
+    Friend WithEvents TabInsteonTraffic As System.Windows.Forms.TabPage
+    Friend WithEvents ReceivedInsteonTraffic As System.Windows.Forms.RichTextBox
+    Friend WithEvents SentInsteonTraffic As System.Windows.Forms.RichTextBox
+    Friend WithEvents Label91 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents DownloadTimerCoreApp As System.Windows.Forms.Button
+    Friend WithEvents GroupBox33 As System.Windows.Forms.GroupBox
+    Friend WithEvents GetPLCLatitudeLongitude As System.Windows.Forms.Button
+    Friend WithEvents PLCLongitude As System.Windows.Forms.Label
+    Friend WithEvents PLCLatitude As System.Windows.Forms.Label
+    Friend WithEvents EZIOImageList As System.Windows.Forms.ImageList
+    Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents ClearReceivedTraffic As System.Windows.Forms.Button
+    Friend WithEvents ClearSentTraffic As System.Windows.Forms.Button
+    Friend WithEvents Label73 As System.Windows.Forms.Label
+    Friend WithEvents tabEZX10RF As System.Windows.Forms.TabPage
+    Private WithEvents EZX10RFMsg As System.Windows.Forms.Label
+    Private WithEvents Label82 As System.Windows.Forms.Label
+    Private WithEvents EZX10RFID As System.Windows.Forms.TextBox
+    Private WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox34 As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanel9 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label98 As System.Windows.Forms.Label
+    Friend WithEvents Label83 As System.Windows.Forms.Label
+    Friend WithEvents WriteCodes As System.Windows.Forms.Button
+    Friend WithEvents TableLayoutPanel10 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents CodeIndex As System.Windows.Forms.NumericUpDown
+End Class
+End Namespace

@@ -1,0 +1,73 @@
+Namespace BelroVik
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Activate05 As System.Windows.Forms.Button
+    Friend WithEvents label25 As System.Windows.Forms.Label
+    Friend WithEvents label26 As System.Windows.Forms.Label
+    Friend WithEvents Activate01 As System.Windows.Forms.Button
+    Friend WithEvents Activate03 As System.Windows.Forms.Button
+    Friend WithEvents label27 As System.Windows.Forms.Label
+    Friend WithEvents label28 As System.Windows.Forms.Label
+    Friend WithEvents Activate02 As System.Windows.Forms.Button
+    Friend WithEvents label29 As System.Windows.Forms.Label
+    Friend WithEvents Activate07 As System.Windows.Forms.Button
+    Friend WithEvents label30 As System.Windows.Forms.Label
+    Friend WithEvents Activate06 As System.Windows.Forms.Button
+    Friend WithEvents label31 As System.Windows.Forms.Label
+    Friend WithEvents Activate04 As System.Windows.Forms.Button
+    Friend WithEvents OutPort As System.Windows.Forms.Button
+    Friend WithEvents AllON As System.Windows.Forms.Button
+    Friend WithEvents AllOff As System.Windows.Forms.Button
+    Friend WithEvents SensorDataVal As System.Windows.Forms.Label
+    Friend WithEvents RefreshSensor As System.Windows.Forms.Button
+    Private WithEvents tabIOConfig As System.Windows.Forms.TabPage
+    Friend WithEvents groupBox20 As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanel7 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents label54 As System.Windows.Forms.Label
+    Friend WithEvents label53 As System.Windows.Forms.Label
+    Friend WithEvents SetALGBehavior As System.Windows.Forms.Button
+    Friend WithEvents GetSetSelection As System.Windows.Forms.ComboBox
+    Friend WithEvents LCmd1In As System.Windows.Forms.NumericUpDown
+    Friend WithEvents HCmd2In As System.Windows.Forms.NumericUpDown
+    Friend WithEvents HCmd1In As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ALGIn As System.Windows.Forms.NumericUpDown
+    Friend WithEvents IOx As System.Windows.Forms.CheckBox
+    Friend WithEvents InpTmr As System.Windows.Forms.NumericUpDown
+    Friend WithEvents LCmd2In As System.Windows.Forms.NumericUpDown
+    Friend WithEvents GetALGBehavior As System.Windows.Forms.Button
+    Friend WithEvents groupBox18 As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents label38 As System.Windows.Forms.Label
+    Friend WithEvents OutTimer1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents OutTimer2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents OutTimer4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents OutTimer3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents label39 As System.Windows.Forms.Label
+    Friend WithEvents label40 As System.Windows.Forms.Label
+    Friend WithEvents label41 As System.Windows.Forms.Label
+    Friend WithEvents OutTimer8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents label42 As System.Windows.Forms.Label
+    Friend WithEvents label43 As System.Windows.Forms.Label
+    Friend WithEvents OutTimer7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents label44 As System.Windows.Forms.Label
+    Friend WithEvents OutTimer6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents OutTimer5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents label45 As System.Windows.Forms.Label
+    Friend WithEvents SetOutTimes As System.Windows.Forms.Button
+    Friend WithEvents GetOutTimes As System.Windows.Forms.Button
+    Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents XMLRepeatPeriod As System.Windows.Forms.NumericUpDown
+    Friend WithEvents RepeatXML As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents StopXML As System.Windows.Forms.Button
+    Friend WithEvents TimerOverrides As System.Windows.Forms.CheckBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+End Class
+End Namespace

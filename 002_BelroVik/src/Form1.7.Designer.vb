@@ -1,0 +1,74 @@
+Namespace BelroVik
+    Partial Class Form1
+        Inherits System.Windows.Forms.Form
+
+        Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+        Friend WithEvents Label48 As System.Windows.Forms.Label
+        Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
+        Friend WithEvents groupBox19 As System.Windows.Forms.GroupBox
+        Friend WithEvents RichTextBox2 As System.Windows.Forms.RichTextBox
+        Friend WithEvents label50 As System.Windows.Forms.Label
+        Friend WithEvents SetInputAlarm As System.Windows.Forms.Button
+        Friend WithEvents InputAlarm As System.Windows.Forms.ComboBox
+        Friend WithEvents HLInputAlarm As System.Windows.Forms.NumericUpDown
+        Friend WithEvents LHInputAlarm As System.Windows.Forms.NumericUpDown
+        Friend WithEvents GetInputAlarm As System.Windows.Forms.Button
+        Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
+        Friend WithEvents Label35 As System.Windows.Forms.Label
+        Friend WithEvents Label49 As System.Windows.Forms.Label
+        Friend WithEvents Label56 As System.Windows.Forms.Label
+        Friend WithEvents Label57 As System.Windows.Forms.Label
+        Friend WithEvents tabEZUIRT As System.Windows.Forms.TabPage
+        Friend WithEvents EZUIRTReset As System.Windows.Forms.Button
+        Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+        Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+        Friend WithEvents IRCodeRefresh As System.Windows.Forms.Button
+        Private WithEvents EZUIRT_Label As System.Windows.Forms.Label
+        Private WithEvents Label52 As System.Windows.Forms.Label
+        Private WithEvents EZUIRTID As System.Windows.Forms.TextBox
+        Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+        Friend WithEvents IRRecordWrite As System.Windows.Forms.Button
+        Friend WithEvents TableLayoutPanel15 As System.Windows.Forms.TableLayoutPanel
+        Friend WithEvents IRRecordInUse As System.Windows.Forms.CheckBox
+        Friend WithEvents IRCodeNumber As System.Windows.Forms.NumericUpDown
+        Friend WithEvents Label135 As System.Windows.Forms.Label
+        Friend WithEvents Label141 As System.Windows.Forms.Label
+        Friend WithEvents Label142 As System.Windows.Forms.Label
+        Friend WithEvents Label143 As System.Windows.Forms.Label
+        Friend WithEvents IRRecordGroup As System.Windows.Forms.NumericUpDown
+        Friend WithEvents IRRecordCommand As System.Windows.Forms.NumericUpDown
+        Friend WithEvents IRRecordCMD1 As System.Windows.Forms.NumericUpDown
+        Friend WithEvents IRRecordCMD2 As System.Windows.Forms.NumericUpDown
+        Friend WithEvents IRRecordAddress As System.Windows.Forms.NumericUpDown
+        Friend WithEvents Label144 As System.Windows.Forms.Label
+        Friend WithEvents Label145 As System.Windows.Forms.Label
+        Friend WithEvents Label146 As System.Windows.Forms.Label
+        Friend WithEvents Label147 As System.Windows.Forms.Label
+        Friend WithEvents Label148 As System.Windows.Forms.Label
+        Friend WithEvents Label149 As System.Windows.Forms.Label
+        Friend WithEvents IRRecordLinked As System.Windows.Forms.CheckBox
+        Friend WithEvents IRRecordRead As System.Windows.Forms.Button
+        Friend WithEvents TableLayoutPanel16 As System.Windows.Forms.TableLayoutPanel
+        Friend WithEvents IRRecordToggle As System.Windows.Forms.CheckBox
+        Friend WithEvents Label59 As System.Windows.Forms.Label
+        Friend WithEvents Label60 As System.Windows.Forms.Label
+        Friend WithEvents Label150 As System.Windows.Forms.Label
+        Friend WithEvents IRType As System.Windows.Forms.ComboBox
+        Friend WithEvents GroupBox12 As System.Windows.Forms.GroupBox
+        Friend WithEvents Label33 As System.Windows.Forms.Label
+        Friend WithEvents IRWriteHouseCode As System.Windows.Forms.Button
+        Friend WithEvents IRReadHouseCode As System.Windows.Forms.Button
+        Friend WithEvents IRHouseCodeLabel As System.Windows.Forms.ComboBox
+        Friend WithEvents IRTypeLabel As System.Windows.Forms.Label
+        Friend WithEvents IRAddressLabel As System.Windows.Forms.Label
+        Friend WithEvents IRCmdLabel As System.Windows.Forms.Label
+        Private WithEvents Label51 As System.Windows.Forms.Label
+        Private WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+        Private WithEvents Label151 As System.Windows.Forms.Label
+        Friend WithEvents Label152 As System.Windows.Forms.Label
+        Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+        Friend WithEvents EZRainInhibitOff As System.Windows.Forms.Button
+        Friend WithEvents EZRainInhibitOn As System.Windows.Forms.Button
+        Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    End Class
+End Namespace
