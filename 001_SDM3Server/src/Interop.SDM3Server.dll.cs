@@ -285,4 +285,19 @@ namespace SDM3Server
         [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)]
         string GetCurrentProcess();
     }
+    
+    /// <summary>
+    /// The server object as the program holds it: its events and the calls the program makes.
+    /// </summary>
+    public interface SDM3 : ISDM3Events_Event
+    {
+        
+        [System.Runtime.InteropServices.DispIdAttribute(203)]
+        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.VariantBool)]
+        bool SendText([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string Text);
+        
+        [System.Runtime.InteropServices.DispIdAttribute(209)]
+        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.VariantBool)]
+        bool SendINSTEON([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string toID, [System.Runtime.InteropServices.InAttribute()] short cmd1, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.DefaultParameterValueAttribute(((short)(255)))] short cmd2, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.DefaultParameterValueAttribute("")] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string extendedData, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.DefaultParameterValueAttribute(((short)(-1)))] short hops);
+    }
 }

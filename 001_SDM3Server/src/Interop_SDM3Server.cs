@@ -57,11 +57,11 @@ namespace SDM3Server {
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(216)]
-        void OnProgressStart([In] short length, out bool Result);
+        void OnProgressStart([In] short length, ref bool Result);
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(217)]
-        void OnProgress([In] short percent, [In] short count, [In] short length, out bool Result);
+        void OnProgress([In] short percent, [In] short count, [In] short length, ref bool Result);
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(218)]
@@ -137,7 +137,7 @@ namespace SDM3Server {
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(231)]
-        void OnEnumeratedLink([In] short recordType, [In] [MarshalAs(UnmanagedType.BStr)] string deviceID, [In] short recordNumber, [In] [MarshalAs(UnmanagedType.BStr)] string dbDeviceID, [In] short linkType, [In] short groupID, [In] short cmd1, [In] short cmd2, [In] short data, [In] int Address, [In] int nextAddress, [In] [MarshalAs(UnmanagedType.BStr)] string recordData, out bool Result);
+        void OnEnumeratedLink([In] short recordType, [In] [MarshalAs(UnmanagedType.BStr)] string deviceID, [In] short recordNumber, [In] [MarshalAs(UnmanagedType.BStr)] string dbDeviceID, [In] short linkType, [In] short groupID, [In] short cmd1, [In] short cmd2, [In] short data, [In] int Address, [In] int nextAddress, [In] [MarshalAs(UnmanagedType.BStr)] string recordData, ref bool Result);
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(232)]
@@ -153,7 +153,7 @@ namespace SDM3Server {
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(235)]
-        void OnProgressError([In] short percent, [In] short count, [In] short length, out bool Result);
+        void OnProgressError([In] short percent, [In] short count, [In] short length, ref bool Result);
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(236)]
@@ -161,7 +161,7 @@ namespace SDM3Server {
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(237)]
-        void OnEnumeratedDevice([In] short recordType, [In] [MarshalAs(UnmanagedType.BStr)] string deviceID, [In] short delta, [In] short onlevel, [In] [MarshalAs(UnmanagedType.BStr)] string typeinfo, [In] short hop, [In] short deviceFamily, out bool Result);
+        void OnEnumeratedDevice([In] short recordType, [In] [MarshalAs(UnmanagedType.BStr)] string deviceID, [In] short delta, [In] short onlevel, [In] [MarshalAs(UnmanagedType.BStr)] string typeinfo, [In] short hop, [In] short deviceFamily, ref bool Result);
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(238)]
@@ -265,4 +265,168 @@ namespace SDM3Server {
     ///</summary>
     [ComVisible(false)]
     public delegate void ISDM3Events_OnDMIsReadyChangeEventHandler(bool DMisReady);
+    
+    /// <summary>
+    ///OnText is received from the server as event 201.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnTextEventHandler(string Text);
+    
+    /// <summary>
+    ///OnINSTEON is received from the server as event 203.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnINSTEONEventHandler(short eventID, string fromID, string toID, short flags, short cmd1, short cmd2, string extendedData);
+    
+    /// <summary>
+    ///OnX10 is received from the server as event 204.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnX10EventHandler(bool isAddress, string x10data);
+    
+    /// <summary>
+    ///OnX10Address is received from the server as event 211.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnX10AddressEventHandler(string x10text);
+    
+    /// <summary>
+    ///OnX10Command is received from the server as event 212.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnX10CommandEventHandler(string x10text);
+    
+    /// <summary>
+    ///OnAddedID is received from the server as event 213.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnAddedIDEventHandler(string deviceID, bool deviceIsResponder, short groupID);
+    
+    /// <summary>
+    ///OnUSBArrival is received from the server as event 214.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnUSBArrivalEventHandler(int vendorID, int productID);
+    
+    /// <summary>
+    ///OnUSBUnplugged is received from the server as event 215.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnUSBUnpluggedEventHandler(int vendorID, int productID);
+    
+    /// <summary>
+    ///OnX10Extended is received from the server as event 225.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnX10ExtendedEventHandler(string x10data);
+    
+    /// <summary>
+    ///OnTickEvent is received from the server as event 226.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnTickEventEventHandler();
+    
+    /// <summary>
+    ///OnMyINSTEONMessage is received from the server as event 205.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnMyINSTEONMessageEventHandler(string fromID, short flags, short cmd1, short cmd2, string extendedData);
+    
+    /// <summary>
+    ///OnOtherINSTEONMessage is received from the server as event 206.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnOtherINSTEONMessageEventHandler(string fromID, string toID, short flags, short cmd1, short cmd2, string extendedData);
+    
+    /// <summary>
+    ///OnINSTEONPacket is received from the server as event 207.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnINSTEONPacketEventHandler(string fromID, string toID, short flags, short cmd1, short cmd2, string extendedData);
+    
+    /// <summary>
+    ///OnACKINSTEON is received from the server as event 208.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnACKINSTEONEventHandler(string fromID, short flags, short cmd1, short cmd2, string extendedData);
+    
+    /// <summary>
+    ///OnNAKINSTEON is received from the server as event 209.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnNAKINSTEONEventHandler(string fromID);
+    
+    /// <summary>
+    ///OnLinkINSTEON is received from the server as event 229.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnLinkINSTEONEventHandler(string fromID, string toID, short flags, short cmd1, short cmd2, string extendedData);
+    
+    /// <summary>
+    ///OnSALADText is received from the server as event 228.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnSALADTextEventHandler(string Text);
+    
+    /// <summary>
+    ///OnTimerFired is received from the server as event 230.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnTimerFiredEventHandler(int timerGroupID, int timerEventID);
+    
+    /// <summary>
+    ///OnEnumeratedLink is received from the server as event 231.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnEnumeratedLinkEventHandler(short recordType, string deviceID, short recordNumber, string dbDeviceID, short linkType, short groupID, short cmd1, short cmd2, short data, int Address, int nextAddress, string recordData, out bool Result);
+    
+    /// <summary>
+    ///OnGotRemoteRecord is received from the server as event 232.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnGotRemoteRecordEventHandler(string deviceID, short recordPosition, string dbDeviceID, bool dbDeviceIDIsResponder, short dbGroupID, short dbFlags, short dbOnLevel, short dbRampRate, short dbData);
+    
+    /// <summary>
+    ///OnSALADDebug is received from the server as event 233.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnSALADDebugEventHandler(int Address, string mapline);
+    
+    /// <summary>
+    ///OnSetupLink is received from the server as event 236.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnSetupLinkEventHandler(string deviceID, bool deviceIDisResponder, short groupID, string sourceDeviceID, short presetDim, short rampRate, short dataByte, bool completed, short status);
+    
+    /// <summary>
+    ///OnEnumeratedDevice is received from the server as event 237.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnEnumeratedDeviceEventHandler(short recordType, string deviceID, short delta, short onlevel, string typeinfo, short hop, short deviceFamily, out bool Result);
+    
+    /// <summary>
+    ///OnEnumeratedDeviceExtra is received from the server as event 238.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnEnumeratedDeviceExtraEventHandler(string deviceID, short infoType, short Address, string data);
+    
+    /// <summary>
+    ///OnBytesSaved is received from the server as event 240.
+    ///</summary>
+    [ComVisible(false)]
+    public delegate void ISDM3Events_OnBytesSavedEventHandler(string toID, int Address, string hexdata);
+    
+    /// <summary>
+    ///ISDM3Events_Event holds the server's events that a .NET client subscribes to; the runtime
+    ///passes each subscription to ISDM3Events_EventProvider, which advises a sink on the server.
+    ///</summary>
+    [ComEventInterface(typeof(ISDM3Events), typeof(ISDM3Events_EventProvider))]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
+    [ComVisible(false)]
+    public interface ISDM3Events_Event {
+        
+        event ISDM3Events_OnTextEventHandler OnText;
+        
+        event ISDM3Events_OnINSTEONEventHandler OnINSTEON;
+    }
 }

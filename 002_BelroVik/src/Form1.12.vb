@@ -1,6 +1,6 @@
 Option Explicit On
 Imports System.IO
-Imports Interop.SDM3Server
+Imports SDM3Server
 Imports System.ComponentModel
 Imports System.Net
 Imports System.Net.Sockets
