@@ -16,6 +16,40 @@ End Enum
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+#Region "Load"
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        ' Each action's command is two hex bytes with a separator at index 2: "11 FF" is cmd1 11, cmd2 FF.
+        OnOffCmdText = New String() {"On", "Off"}
+        OnOffCmd = New String() {"11 FF", "13 00"}
+        DimmerCmdText = New String() {"On", "Off", "On 50%", "Brighten", "Dim"}
+        DimmerCmd = New String() {"11 FF", "13 00", "11 80", "15 00", "16 00"}
+        EZRainCmdText = New String() {"Run zone 1", "Run zone 2", "Run zone 3", "Run zone 4", "Run zone 5", "Run zone 6", "Run zone 7", "Run zone 8", "Stop zones", "Run program 1", "Run program 2", "Run program 3", "Run program 4", "Stop program 1"}
+        EZRainCmd = New String() {"40 00", "40 01", "40 02", "40 03", "40 04", "40 05", "40 06", "40 07", "41 00", "42 00", "42 01", "42 02", "42 03", "43 00"}
+        EZIOCmdText = New String() {"Output 1 on", "Output 1 off", "Output 2 on", "Output 2 off", "All outputs on", "All outputs off"}
+        EZIOCmd = New String() {"45 00", "46 00", "45 01", "46 01", "48 FF", "48 00"}
+        OnOffX10CmdText = New String() {"On", "Off"}
+        OnOffX10Cmd = New String() {"X10ON", "X10OFF"}
+        ' X10 house codes A to P as high-nibble codes; unit n has the code of house n - 1.
+        X10HouseCodes = New Short() {&H60, &HE0, &H20, &HA0, &H10, &H90, &H50, &HD0, &H70, &HF0, &H30, &HB0, &H0, &H80, &H40, &HC0}
+        LinkData = New Short(7) {}
+        ReDim LinkListStruct(2048)
+        ReDim syncStringArray(4096)
+        receivedatabuf = New Byte(4095) {}
+        PLCTimerDeviceType.SelectedIndex = 0
+        EZBridgeTimerDeviceType.SelectedIndex = 0
+        MacroActorType.SelectedIndex = 0
+        MacroResponderType.SelectedIndex = 0
+
+        ' What the program wrote in an earlier run comes back; a missing file leaves the default.
+        If IO.File.Exists("ipaddr.cfg") Then Field_EZBridgeIP.Text = IO.File.ReadAllLines("ipaddr.cfg")(0)
+        If IO.File.Exists("logging.cfg") Then CheckBox_Logging.Checked = (IO.File.ReadAllText("logging.cfg").Trim = "TRUE")
+        If IO.File.Exists("EZIOModel") Then ComboBox3.SelectedIndex = ComboBox3.Items.IndexOf(IO.File.ReadAllText("EZIOModel"))
+        If IO.File.Exists("EZIOID") Then field_EZIOModuleID1.Text = IO.File.ReadAllText("EZIOID")
+        If IO.File.Exists("LINKMGRID") Then modulelinkid.Text = IO.File.ReadAllText("LINKMGRID")
+        LoadSavedIDs()
+    End Sub
+#End Region
+
 #Region "Sending INSTEON messages"
     ''' <summary>
     ''' Records the message as the pending one, lists it as sent traffic and sends it over the

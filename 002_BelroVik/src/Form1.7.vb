@@ -254,7 +254,7 @@ Partial Public Class Form1
     ''' The file is rewritten on every change, so it holds whatever the field contains at that
     ''' moment, including partial edits.
     ''' </summary>
-    Private Sub Field_EZBridgeIP_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Field_EZBridgeIP_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Field_EZBridgeIP.TextChanged
         Using SW As StreamWriter = New StreamWriter("ipaddr.cfg")
             SW.WriteLine(Field_EZBridgeIP.Text)
             SW.Close()
