@@ -99,3 +99,37 @@ Public Module UI
         Pump(50)
     End Sub
 End Module
+
+''' <summary>The stand-ins the tests talk to, started once in this process.</summary>
+Public Module Hosts
+    Public Const BridgePort As Integer = 2323
+    Public Const GeocoderPort As Integer = 8765
+    Public Bridge As EZBridgeStandIn
+
+    Public Sub StartHosts()
+        If Bridge IsNot Nothing Then Return
+        Bridge = New EZBridgeStandIn()
+        Bridge.Start(BridgePort)
+        GeocoderStandIn.Start(GeocoderPort)
+        My.MySettings.Default.GeocodeURL = "http://127.0.0.1:" & GeocoderPort & "/geocode?location="
+    End Sub
+
+    ''' <summary>Starts Form1 and connects it to the EZBridge stand-in as the user does.</summary>
+    Public Function StartOnBridge() As BelroVik.Form1
+        StartHosts()
+        Dim form = Start()
+        Ctl(form, "Field_EZBridgeIP").Text = "127.0.0.1"
+        Ctl(form, "Field_EZBridgePort").Text = CStr(BridgePort)
+        Click(form, "Button_ConnecttoCommDevice")
+        WaitFor(Function() Connection(form).StartsWith("Connected to EZBridge"), 10, "connection")
+        Return form
+    End Function
+
+    Public Function Connection(ByVal form As Form) As String
+        Return CType(Ctl(form, "StatusStrip1"), StatusStrip).Items("ToolStrip_ConnectionStatus").Text
+    End Function
+
+    Public Function Received(ByVal form As Form) As String
+        Return Ctl(form, "receivedata").Text
+    End Function
+End Module

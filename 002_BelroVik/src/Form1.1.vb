@@ -50,6 +50,51 @@ Partial Public Class Form1
     End Sub
 #End Region
 
+#Region "Connect"
+    ''' <summary>
+    ''' Connects to the chosen transport, or disconnects from the connected one.
+    ''' </summary>
+    Private Sub Button_ConnecttoCommDevice_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_ConnecttoCommDevice.Click
+        If EZBridgeConnection.ClientConnection Or PLCConnection.Connected Then
+            If EZBridgeConnection.ClientConnection Then
+                Thread1.Abort()
+                EZBridgeConnection.stream.Close()
+                client.Close()
+            End If
+            EZBridgeConnection.ClientConnection = False
+            EZBridgeConnection.UseEZBridge = False
+            PLCConnection.Connected = False
+            PLCConnection.UsePLC = False
+            ConnectButton("Connect")
+            SetConnectionStatus("Not connected")
+        ElseIf UsePLC.Checked Then
+            ' One server object serves the whole run: assigning DM again would remove its handlers.
+            If DM Is Nothing Then DM = CreateObject("SDM3Server.SDM3")
+            PLCConnection.UsePLC = True
+            PLCConnection.Connected = True
+            EZBridgeConnection.UseEZBridge = False
+            ConnectButton("Disconnect")
+            SetConnectionStatus("Connected to PLC")
+        Else
+            Try
+                client = New Net.Sockets.TcpClient(Field_EZBridgeIP.Text, CInt(Field_EZBridgePort.Text))
+            Catch ex As Exception
+                MsgBox("Could not connect to the EZBridge at " & Field_EZBridgeIP.Text & ":" & Field_EZBridgePort.Text & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+                Exit Sub
+            End Try
+            EZBridgeConnection.stream = client.GetStream()
+            EZBridgeConnection.ClientConnection = True
+            EZBridgeConnection.UseEZBridge = True
+            PLCConnection.UsePLC = False
+            Thread1 = New Threading.Thread(AddressOf ReceiveMsg) With {.IsBackground = True}
+            Thread1.Start()
+            Dim Bytecmd() As Byte = Encoding.ASCII.GetBytes("<?xml version=" & Chr(34) & "1.0" & Chr(34) & "?><command>GetRevision</command>")
+            EZBridgeConnection.stream.Write(Bytecmd, 0, Bytecmd.Length)
+            ConnectButton("Disconnect")
+        End If
+    End Sub
+#End Region
+
 #Region "Sending INSTEON messages"
     ''' <summary>
     ''' Records the message as the pending one, lists it as sent traffic and sends it over the

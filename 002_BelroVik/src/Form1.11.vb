@@ -524,7 +524,7 @@ Partial Public Class Form1
 
         client = New WebClient()
         ' The address is escaped so that spaces and ampersands cannot split the query string.
-        MyStream = client.OpenRead("http://api.local.yahoo.com/MapsService/V1/geocode?appid=YOUR_APP_ID&location=" & Uri.EscapeDataString(PLCAddress.Text))
+        MyStream = client.OpenRead(My.Settings.GeocodeURL & Uri.EscapeDataString(PLCAddress.Text))
         MyReader = New XmlTextReader(MyStream)
         ' With no resolver, the reader does not fetch DTDs or external entities named in the
         ' reply.

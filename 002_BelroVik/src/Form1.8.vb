@@ -514,7 +514,7 @@ Partial Public Class Form1
     Private Sub Lookup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lookup.Click
 
         Dim client As WebClient = New WebClient()
-        Dim stream As System.IO.Stream = client.OpenRead("http://api.local.yahoo.com/MapsService/V1/geocode?appid=YOUR_APP_ID&location=" & Uri.EscapeDataString(Address.Text))
+        Dim stream As System.IO.Stream = client.OpenRead(My.Settings.GeocodeURL & Uri.EscapeDataString(Address.Text))
         Dim textReader As XmlTextReader = New XmlTextReader(stream)
         textReader.DtdProcessing = DtdProcessing.Ignore
         textReader.XmlResolver = Nothing

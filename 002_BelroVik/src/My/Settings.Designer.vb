@@ -43,6 +43,18 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://api.local.yahoo.com/MapsService/V1/geocode?appid=YOUR_APP_ID&location=")>  _
+        Public Property GeocodeURL() As String
+            Get
+                Return CType(Me("GeocodeURL"),String)
+            End Get
+            Set
+                Me("GeocodeURL") = value
+            End Set
+        End Property
     End Class
 End Namespace
 

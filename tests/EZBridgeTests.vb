@@ -1,0 +1,141 @@
+Public Class EZBridgeTests
+    ' J1: connect shows the bridge's revision and toggles the button; a wrong address leaves "Connect".
+    <Fact>
+    Public Sub ConnectAndDisconnect()
+        Dim form = StartOnBridge()
+        Assert.Equal("Connected to EZBridge Rev. 1.0", Connection(form))
+        Assert.Equal("Disconnect", Ctl(form, "Button_ConnecttoCommDevice").Text)
+        Click(form, "Button_ConnecttoCommDevice")
+        Assert.Equal("Connect", Ctl(form, "Button_ConnecttoCommDevice").Text)
+        Ctl(form, "Field_EZBridgePort").Text = "1"
+        Click(form, "Button_ConnecttoCommDevice")
+        Assert.Contains(Messages, Function(m) m.StartsWith("Could not connect"))
+        Assert.Equal("Connect", Ctl(form, "Button_ConnecttoCommDevice").Text)
+        form.Close()
+    End Sub
+
+    ' J18, J19 over the EZBridge: the module's firmware, then an output toggled on.
+    <Fact>
+    Public Sub EZIOFirmwareAndOutputThroughBridge()
+        Dim form = StartOnBridge()
+        Ctl(form, "field_EZIOModuleID1").Text = "11.22.33"
+        WaitFor(Function() Ctl(form, "LabelEZIOFirmware1").Text.StartsWith("Connected v"), 10, "firmware")
+        Click(form, "Activate03")
+        WaitFor(Function() Ctl(form, "Activate03").Text = "Off", 10, "output 3 on")
+        Assert.Equal("On", Ctl(form, "Activate01").Text)
+        Assert.Equal("11.22.33", IO.File.ReadAllText("EZIOID"))
+        form.Close()
+    End Sub
+
+    ' J41: a module that does not answer is retried, then given up with every state machine idle.
+    <Fact>
+    Public Sub SilentModuleTimesOut()
+        Dim form = StartOnBridge()
+        Dim attempts As New List(Of String)
+        AddHandler CType(Ctl(form, "StatusStrip1"), StatusStrip).Items("ToolStrip_MessageBar").TextChanged, Sub(s, e) attempts.Add(Status(form))
+        Ctl(form, "field_EZIOModuleID1").Text = "99.99.99"
+        WaitFor(Function() Messages.Contains("Insteon Message Timeout"), 30, "timeout")
+        Assert.Contains("Attempt:2", attempts)
+        Assert.Contains("Attempt:4", attempts)
+        Assert.Equal("ready", Status(form))
+        form.Close()
+    End Sub
+
+    ' J3: Find EZBridge runs the finder and shows the address it wrote.
+    <Fact>
+    Public Sub FindBridgeFillsAddress()
+        StartHosts()
+        Dim form = Start()
+        For Each file In {"FindEZBridge.exe", "EZBridge.exe", "modules.txt"}
+            IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, file), file)
+        Next
+        Click(form, "Button_FindEZBridge")
+        Assert.Equal("127.0.0.1", Ctl(form, "Field_EZBridgeIP").Text)
+        form.Close()
+    End Sub
+
+    ' J4, J5: with logging on, the commands sent from the XML console and the answers are logged.
+    <Fact>
+    Public Sub XmlConsoleSendsEachCommandAndLogs()
+        Dim form = StartOnBridge()
+        CType(Ctl(form, "CheckBox_Logging"), CheckBox).Checked = True
+        Ctl(form, "senddata").Text = "<command>GetRevision</command>" & vbCrLf & "<command>Bogus</command>"
+        Click(form, "Button_SendXML")
+        WaitFor(Function() Received(form).Contains("<Command>Bogus</Command><Status>Unknown command"), 10, "answers")
+        Assert.Contains("TRUE", IO.File.ReadAllText("logging.cfg"))
+        Assert.Contains("<command>Bogus</command>", IO.File.ReadAllText("log.txt"))
+        form.Close()
+    End Sub
+
+    ' J7, J9: passwords must match; once security is on, a command without the password is refused.
+    <Fact>
+    Public Sub SecurityAndSettingsCommands()
+        Dim form = StartOnBridge()
+        Click(form, "SetLatLong")
+        Assert.Contains(Messages, Function(m) m.StartsWith("Use the lookup command"))
+        Ctl(form, "Password1").Text = "abc"
+        Ctl(form, "Password2").Text = "abd"
+        Assert.False(Ctl(form, "SetSecurity").Enabled)
+        Assert.Equal(Color.Red, Ctl(form, "Password1").BackColor)
+        Ctl(form, "Password2").Text = "abc"
+        CType(Ctl(form, "SecurityEnabled"), CheckBox).Checked = True
+        Click(form, "SetSecurity")
+        CType(Ctl(form, "TimeZoneSelection"), ComboBox).SelectedIndex = 1
+        Click(form, "SetTimeZone")
+        WaitFor(Function() Received(form).Contains("<Command>SetTimeZone</Command><Status>OK"), 10, "time zone set")
+        CType(Ctl(form, "SecurityEnabled"), CheckBox).Checked = False
+        Click(form, "SetEZBridgeTime")
+        WaitFor(Function() Received(form).Contains("<Command>SetClock</Command><Status>Refused"), 10, "refusal")
+        form.Close()
+        Bridge.Execute("SetPasswd<State>OFF</State><secpasswd>abc</secpasswd>", Nothing)
+        form = Start()
+        Click(form, "NTPServer")
+        Assert.Contains("Connect to EZBridge First", Messages)
+        form.Close()
+    End Sub
+
+    ' J8: an address in the geocoder's file gives its latitude and longitude; another gives none.
+    <Fact>
+    Public Sub LookupLatitudeLongitude()
+        StartHosts()
+        Dim form = Start()
+        Ctl(form, "Address").Text = "1 Main Street, Springfield"
+        Click(form, "Lookup")
+        Assert.Equal("39.7817", Ctl(form, "Latitude").Text)
+        Assert.Equal("-89.6501", Ctl(form, "Longitude").Text)
+        Ctl(form, "PLCAddress").Text = "Nowhere 5"
+        Click(form, "PLCLookupAddress")
+        Assert.Equal("", Ctl(form, "SetPLCLatitude").Text)
+        form.Close()
+    End Sub
+
+    ' J11: two timers added and listed, one deleted by its record number.
+    <Fact>
+    Public Sub BridgeTimersAddListDelete()
+        Dim form = StartOnBridge()
+        Ctl(form, "EZBridgeTimerDeviceID").Text = "11.22.33"
+        CType(Ctl(form, "EZBridgeTimerMonday"), CheckBox).Checked = True
+        CType(Ctl(form, "EZBridgeTimerAbsHour"), NumericUpDown).Value = 7
+        CType(Ctl(form, "EZBridgeTimerAbsMinute"), NumericUpDown).Value = 5
+        Click(form, "EZBridgeAddTimer")
+        CType(Ctl(form, "EZBridgeTimerSunsetM"), RadioButton).Checked = True
+        CType(Ctl(form, "EZBridgeTimerRTHour"), NumericUpDown).Value = 1
+        CType(Ctl(form, "EZBridgeTimerRTMinute"), NumericUpDown).Value = 30
+        CType(Ctl(form, "EZBridgeTimerDeviceAction"), ComboBox).SelectedIndex = 1
+        Click(form, "EZBridgeAddTimer")
+        Pump(300)
+        Dim list = CType(Ctl(form, "EZBridgeTimerList"), ListBox)
+        Click(form, "EZBridgeListTimers")
+        WaitFor(Function() list.Items.Count >= 2, 10, "timer list")
+        Dim first As String = list.Items(list.Items.Count - 2).ToString()
+        Assert.Contains("<D>2</D><T>0705</T>", first)
+        Assert.Contains("<T>T-0130</T><M>11.22.33</M><C>C113C200</C>", list.Items(list.Items.Count - 1).ToString())
+        Dim count As Integer = list.Items.Count
+        list.SelectedIndex = count - 2
+        Click(form, "EZBridgeDeleteTimer")
+        Click(form, "EZBridgeListTimers")
+        WaitFor(Function() list.Items.Count = count - 1, 10, "shorter list")
+        Assert.DoesNotContain(first, list.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+        form.Close()
+    End Sub
+End Class
