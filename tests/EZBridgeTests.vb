@@ -139,3 +139,74 @@ Public Class EZBridgeTests
         form.Close()
     End Sub
 End Class
+
+Public Class EZBridgeFileTests
+    ' J10: the chosen .bin file is uploaded to the bridge's FTP service and the connection closed.
+    <Fact>
+    Public Sub UpgradeUploadsImage()
+        Dim form = StartOnBridge()
+        IO.File.WriteAllBytes("new.bin", New Byte(1499) {})
+        FileToPick = IO.Path.GetFullPath("new.bin")
+        Click(form, "UpgradeModule")
+        WaitFor(Function() Messages.Any(Function(m) m.StartsWith("Update complete")), 15, "upload")
+        Assert.Equal(1500, Bridge.ImageBytes)
+        Assert.Equal("Connect", Ctl(form, "Button_ConnecttoCommDevice").Text)
+        form.Close()
+    End Sub
+
+    ' J5: a command file is opened into the send box, and the send box saved to a file.
+    <Fact>
+    Public Sub XmlConsoleOpensAndSavesCommandFiles()
+        Dim form = Start()
+        IO.File.WriteAllText("cmds.xml", "<command>LstTimers</command>")
+        FileToPick = IO.Path.GetFullPath("cmds.xml")
+        Click(form, "Button_OpenFile")
+        Assert.Equal("<command>LstTimers</command>", Ctl(form, "senddata").Text)
+        Ctl(form, "senddata").Text = "<command>GetRevision</command>"
+        FileToPick = IO.Path.GetFullPath("saved.xml")
+        Click(form, "Button_SaveCommandFile")
+        Assert.Equal("<command>GetRevision</command>", IO.File.ReadAllText("saved.xml"))
+        form.Close()
+    End Sub
+End Class
+
+Public Class ReceiveMsgTests
+    ' The bridge's answers as ReceiveMsg parses them, written by a raw peer: a timer list split over
+    ' two reads, an ACK whose ID bytes carry "0X", and a NAK that abandons the send.
+    <Fact>
+    Public Sub ParsesSplitListsAcksAndNaks()
+        Dim peer As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 2324)
+        peer.Start()
+        Dim form = Start()
+        Ctl(form, "Field_EZBridgeIP").Text = "127.0.0.1"
+        Ctl(form, "Field_EZBridgePort").Text = "2324"
+        Click(form, "Button_ConnecttoCommDevice")
+        Dim stream = peer.AcceptTcpClient().GetStream()
+        Dim send = Sub(xml As String)
+                       stream.Write(System.Text.Encoding.ASCII.GetBytes(xml), 0, xml.Length)
+                       Pump(300)
+                   End Sub
+        send("<Response><Command>GetRevision</Command><Parameter1>Revision 2.5</Parameter1></Response>")
+        Assert.Equal("Connected to EZBridge Rev. 2.5", Connection(form))
+        send("<Response><Command>LstTimers</Command><Tr>4<D>2</D><T>0705</T></Tr><Tr>9<D>3")
+        send("</D><T>0800</T></Tr></Response>")
+        Dim list = CType(Ctl(form, "EZBridgeTimerList"), ListBox)
+        Assert.Equal({"<Tr>4<D>2</D><T>0705</T></Tr>", "<Tr>9<D>3</D><T>0800</T></Tr>"}, list.Items.Cast(Of String)())
+        list.SelectedIndex = 1
+        Click(form, "EZBridgeDeleteTimer")
+        Dim buffer(1023) As Byte
+        Dim got As String = System.Text.Encoding.ASCII.GetString(buffer, 0, stream.Read(buffer, 0, 1024))
+        Assert.Contains("<record>9</record>", got)
+
+        Ctl(form, "field_EZIOModuleID1").Text = "0A.1B.2C"
+        Dim ack As String = "<Response><Command>InsStdMsg</Command><Parameter3>0X0A</Parameter3><Parameter4>0X1B</Parameter4><Parameter5>0X2C</Parameter5>" &
+            "<Parameter9>0X2B</Parameter9><Parameter10>0X28</Parameter10><Parameter11>0X00</Parameter11></Response>"
+        send(ack)
+        Assert.Contains("from ID:0A.1B.2C flags:2B cmd1:28 cmd2:0", Ctl(form, "ReceivedInsteonTraffic").Text)
+        send(ack.Replace("0X2B", "0XA0").Replace("0X28", "0X2B"))
+        WaitFor(Function() Messages.Any(Function(m) m.StartsWith("Error Sending Message")), 10, "NAK message")
+        Assert.Equal("ready", Status(form))
+        form.Close()
+        peer.Stop()
+    End Sub
+End Class

@@ -11,6 +11,8 @@ Imports System.Threading
 Public Module UI
     Public Answer As DialogResult = DialogResult.Yes
     Public Messages As New List(Of String)
+    ''' <summary>The file that the next file dialog is answered with.</summary>
+    Public FileToPick As String
     Private boxTimer As Windows.Forms.Timer
 
     Public Function NewDirectory() As String
@@ -41,6 +43,11 @@ Public Module UI
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = Answer
                 f.Close()
+            ElseIf f.GetType().Name = "DialogForm" AndAlso FileToPick IsNot Nothing Then
+                Dim controls = f.Controls.Cast(Of Control)()
+                controls.Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = FileToPick
+                FileToPick = Nothing
+                CType(controls.First(Function(c) c.Text = "Open" Or c.Text = "Save"), Button).PerformClick()
             End If
         Next
     End Sub

@@ -157,9 +157,9 @@ Partial Public Class Form1
                             cmd2 = cmd2.Remove(cmd2.IndexOf("</Par"), cmd2.Length - cmd2.IndexOf("</Par"))
                             cmd2 = cmd2.Replace("X", "")
                             ' Convert.ToInt16 with base 16 throws on an empty or non-hex value,
-                            ' which ends this chunk through the Catch below. 32 is bit 0x20; 160
-                            ' is 0xA0, bits 0x80 and 0x20.
-                            If (Convert.ToInt16(Flags, 16) And 32) = 32 Then
+                            ' which ends this chunk through the Catch below. An ACK has bit 0x20
+                            ' without 0x80; a NAK has both, 0xA0.
+                            If (Convert.ToInt16(Flags, 16) And 160) = 32 Then
                                 ProcessInsteon(InsteonFrom, Convert.ToInt16(Flags, 16), Convert.ToInt16(cmd1, 16), Convert.ToInt16(cmd2, 16), "")
                             ElseIf (Convert.ToInt16(Flags, 16) And 160) = 160 Then
                                 ' On this path the send is abandoned. Both sending flags,

@@ -19,7 +19,7 @@ Partial Public Class Form1
         If PLCConnection.Connected Or EZBridgeConnection.ClientConnection Then
             sendStr = "<command>SetNTPServer"
             sendStr &= "<NTPServer>"
-            sendStr &= NTPServer.Text
+            sendStr &= textBox7.Text
             sendStr &= "</NTPServer>"
             If SecurityEnabled.Checked Then
                 sendStr &= "<secpasswd>" & Password1.Text & "</secpasswd>"
