@@ -140,3 +140,14 @@ Public Module Hosts
         Return Ctl(form, "receivedata").Text
     End Function
 End Module
+
+Public Module PLC
+    ''' <summary>Starts Form1 and connects it to the PLC (the SDM3 server stand-in) as the user does.</summary>
+    Public Function StartOnPLC() As BelroVik.Form1
+        Dim form = Start()
+        CType(Ctl(form, "UsePLC"), RadioButton).Checked = True
+        Click(form, "Button_ConnecttoCommDevice")
+        Assert.Equal("Connected to PLC", Connection(form))
+        Return form
+    End Function
+End Module

@@ -95,6 +95,30 @@ Partial Public Class Form1
     End Sub
 #End Region
 
+#Region "PLC events"
+    Private Sub DM_OnINSTEON(ByVal eventID As Short, ByVal fromID As String, ByVal toID As String, ByVal flags As Short, ByVal cmd1 As Short, ByVal cmd2 As Short, ByVal extendedData As String) Handles DM.OnINSTEON
+        ProcessInsteon(fromID, flags, cmd1, cmd2, extendedData)
+    End Sub
+
+    ''' <summary>
+    ''' Passes each PLC answer, "command=value", to its callback.
+    ''' </summary>
+    Private Sub DM_OnText(ByVal Text As String) Handles DM.OnText
+        Dim value As String = Text.Substring(Text.IndexOf("=") + 1)
+        Select Case Text.Split("="c)(0)
+            Case "getClock" : PLCReceivedTime_TextCallBack(value)
+            Case "getFirmware" : PLCReceivedFirmware_TextCallBack(value)
+            Case "getsunrise" : PLCReceivedSunrise_TextCallBack(value)
+            Case "getsunset" : PLCReceivedSunset_TextCallBack(value)
+            Case "getlatlong"
+                PLCReceivedLatitude_TextCallBack(value.Split(","c)(0))
+                PLCReceivedLongitude_TextCallBack(value.Split(","c)(1))
+            Case Else
+                If Text.StartsWith("listTimers") Then PLCReceivedTimerList(Text)
+        End Select
+    End Sub
+#End Region
+
 #Region "Sending INSTEON messages"
     ''' <summary>
     ''' Records the message as the pending one, lists it as sent traffic and sends it over the
