@@ -46,7 +46,7 @@ Public Class EZBridgeTests
     Public Sub FindBridgeFillsAddress()
         StartHosts()
         Dim form = Start()
-        For Each file In {"FindEZBridge.exe", "EZBridge.exe", "modules.txt"}
+        For Each file In {"FindEZBridge.exe"}
             IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, file), file)
         Next
         Click(form, "Button_FindEZBridge")
