@@ -276,12 +276,6 @@ Partial Public Class Form1
                                 IOx.Checked = False
                             End If
                     End Select
-                    If (value And (1)) = 1 Then
-                        IOx.Checked = True
-                    Else
-                        IOx.Checked = False
-                    End If
-
 
                 Case 2
                     InpTmr.Value = value
