@@ -8,6 +8,7 @@ Public Class EZIOTests
         CType(Ctl(form, "ComboBox3"), ComboBox).SelectedIndex = model
         Ctl(form, "field_EZIOModuleID1").Text = "11.22.33"
         WaitFor(Function() Ctl(form, "LabelEZIOFirmware1").Text.StartsWith("Connected v"), 10, "firmware")
+        WaitReady(form)
         Return form
     End Function
 
