@@ -206,7 +206,7 @@ Partial Public Class Form1
             deviceNumber = deviceNumber.Trim(" "c)
             SetText(StatusStrip1, ToolStrip_MessageBar, "Deleting link record " & deviceNumber)
             GetLinksState.CurrLinkNumber = CInt(Convert.ToInt32(deviceNumber, 16))
-            LinkData(0, 0) = 0
+            LinkData(0) = 0
             GetLinksState.DelLinks = 1
             CommStatus.ProgressStep = (100 / 2)
             CommStatus.TotalProgress = 0
