@@ -3875,7 +3875,7 @@ Partial Class Form1
         Me.CodeIndex.Name = "CodeIndex"
         Me.CodeIndex.Size = New System.Drawing.Size(60, 20)
         Me.CodeIndex.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
-        Me.CodeIndex.Maximum = New Decimal(New Integer() {31, 0, 0, 0})
+        Me.CodeIndex.Maximum = New Decimal(New Integer() {23, 0, 0, 0})
         '
         'CodeInUse
         '
@@ -4254,7 +4254,7 @@ Partial Class Form1
         Me.EZSnsRFCodeID.Name = "EZSnsRFCodeID"
         Me.EZSnsRFCodeID.Size = New System.Drawing.Size(60, 20)
         Me.EZSnsRFCodeID.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
-        Me.EZSnsRFCodeID.Maximum = New Decimal(New Integer() {31, 0, 0, 0})
+        Me.EZSnsRFCodeID.Maximum = New Decimal(New Integer() {23, 0, 0, 0})
         '
         'EZSnsRFInUse
         '
