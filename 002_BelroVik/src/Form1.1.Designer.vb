@@ -76,12 +76,14 @@ Partial Class Form1
         Me.LabelHelp7 = New System.Windows.Forms.Label
         Me.Button_OpenFile = New System.Windows.Forms.Button
         Me.Button_SaveCommandFile = New System.Windows.Forms.Button
+        Me.Label155 = New System.Windows.Forms.Label
         Me.Button_SendXML = New System.Windows.Forms.Button
+        Me.Label23 = New System.Windows.Forms.Label
         Me.Label9 = New System.Windows.Forms.Label
         Me.XMLRepeatPeriod = New System.Windows.Forms.NumericUpDown
         Me.RepeatXML = New System.Windows.Forms.Button
         Me.StopXML = New System.Windows.Forms.Button
-        Me.Label23 = New System.Windows.Forms.Label
+        Me.Label156 = New System.Windows.Forms.Label
         Me.label6 = New System.Windows.Forms.Label
         Me.senddata = New System.Windows.Forms.RichTextBox
         Me.Label10 = New System.Windows.Forms.Label
@@ -708,7 +710,7 @@ Partial Class Form1
         Me.tabEZBridgeControl.Name = "tabEZBridgeControl"
         Me.tabEZBridgeControl.Text = "XML console"
         Me.tabEZBridgeControl.UseVisualStyleBackColor = True
-        Me.tabEZBridgeControl.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label3, Me.ComboBox_Templates, Me.LabelHelp1, Me.Label4, Me.TextBoxDest, Me.LabelHelp2, Me.Label5, Me.TextBox_Flags, Me.LabelHelp4, Me.Label7, Me.ComboBox_C1C2, Me.LabelHelp5, Me.Label8, Me.TextBox_C1C2, Me.LabelHelp6, Me.Button_Clear, Me.LabelHelp7, Me.Button_OpenFile, Me.Button_SaveCommandFile, Me.Button_SendXML, Me.Label9, Me.XMLRepeatPeriod, Me.RepeatXML, Me.StopXML, Me.Label23, Me.label6, Me.senddata, Me.Label10, Me.receivedata})
+        Me.tabEZBridgeControl.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label3, Me.ComboBox_Templates, Me.LabelHelp1, Me.Label4, Me.TextBoxDest, Me.LabelHelp2, Me.Label5, Me.TextBox_Flags, Me.LabelHelp4, Me.Label7, Me.ComboBox_C1C2, Me.LabelHelp5, Me.Label8, Me.TextBox_C1C2, Me.LabelHelp6, Me.Button_Clear, Me.LabelHelp7, Me.Button_OpenFile, Me.Button_SaveCommandFile, Me.Label155, Me.Button_SendXML, Me.Label23, Me.Label9, Me.XMLRepeatPeriod, Me.RepeatXML, Me.StopXML, Me.Label156, Me.label6, Me.senddata, Me.Label10, Me.receivedata})
         '
         'tabEZBridgeConfig
         '
@@ -861,6 +863,7 @@ Partial Class Form1
         Me.LabelHelp1.Size = New System.Drawing.Size(24, 20)
         Me.LabelHelp1.Text = "(?)"
         Me.LabelHelp1.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.LabelHelp1, "Templates: choose an EZBridge command and its XML is written into the send box. For SndIns, type the module ID (AA.BB.CC), the flags (0F sends with three hops) and pick a command pair; then Send XML.")
         '
         'Label4
         '
@@ -882,6 +885,7 @@ Partial Class Form1
         Me.LabelHelp2.Size = New System.Drawing.Size(24, 20)
         Me.LabelHelp2.Text = "(?)"
         Me.LabelHelp2.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.LabelHelp2, "The module to send to, as AA.BB.CC. Double-click to pick a saved device ID.")
         '
         'Label5
         '
@@ -905,6 +909,7 @@ Partial Class Form1
         Me.LabelHelp4.Size = New System.Drawing.Size(24, 20)
         Me.LabelHelp4.Text = "(?)"
         Me.LabelHelp4.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.LabelHelp4, "Message flags as two hex digits; the low bits give the hops: 0F sends with three hops.")
         '
         'Label7
         '
@@ -928,6 +933,7 @@ Partial Class Form1
         Me.LabelHelp5.Size = New System.Drawing.Size(24, 20)
         Me.LabelHelp5.Text = "(?)"
         Me.LabelHelp5.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.LabelHelp5, "Pick a command pair: its cmd1 and cmd2 go into the box beside it.")
         '
         'Label8
         '
@@ -950,6 +956,7 @@ Partial Class Form1
         Me.LabelHelp6.Size = New System.Drawing.Size(24, 20)
         Me.LabelHelp6.Text = "(?)"
         Me.LabelHelp6.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.LabelHelp6, "cmd1 and cmd2 as four hex digits, for example 2B48 peeks address 48.")
         '
         'Button_Clear
         '
@@ -966,6 +973,7 @@ Partial Class Form1
         Me.LabelHelp7.Size = New System.Drawing.Size(24, 20)
         Me.LabelHelp7.Text = "(?)"
         Me.LabelHelp7.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.LabelHelp7, "Clear empties the send box and the template fields.")
         '
         'Button_OpenFile
         '
@@ -983,24 +991,42 @@ Partial Class Form1
         Me.Button_SaveCommandFile.Text = "Save XML file"
         Me.Button_SaveCommandFile.UseVisualStyleBackColor = True
         '
+        'Label155
+        '
+        Me.Label155.Location = New System.Drawing.Point(220, 71)
+        Me.Label155.Name = "Label155"
+        Me.Label155.Size = New System.Drawing.Size(24, 20)
+        Me.Label155.Text = "(?)"
+        Me.Label155.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.Label155, "Open an XML command file into the send box, or save the send box to a file.")
+        '
         'Button_SendXML
         '
-        Me.Button_SendXML.Location = New System.Drawing.Point(220, 71)
+        Me.Button_SendXML.Location = New System.Drawing.Point(252, 71)
         Me.Button_SendXML.Name = "Button_SendXML"
         Me.Button_SendXML.Size = New System.Drawing.Size(68, 26)
         Me.Button_SendXML.Text = "Send XML"
         Me.Button_SendXML.UseVisualStyleBackColor = True
         '
+        'Label23
+        '
+        Me.Label23.Location = New System.Drawing.Point(328, 71)
+        Me.Label23.Name = "Label23"
+        Me.Label23.Size = New System.Drawing.Size(24, 20)
+        Me.Label23.Text = "(?)"
+        Me.Label23.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.Label23, "Send XML sends each <command>...</command> of the send box; the answers show in the receive box.")
+        '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(296, 74)
+        Me.Label9.Location = New System.Drawing.Point(360, 74)
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(125, 18)
         Me.Label9.Text = "Repeat every (ms)"
         '
         'XMLRepeatPeriod
         '
-        Me.XMLRepeatPeriod.Location = New System.Drawing.Point(421, 71)
+        Me.XMLRepeatPeriod.Location = New System.Drawing.Point(485, 71)
         Me.XMLRepeatPeriod.Name = "XMLRepeatPeriod"
         Me.XMLRepeatPeriod.Size = New System.Drawing.Size(60, 20)
         Me.XMLRepeatPeriod.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
@@ -1011,7 +1037,7 @@ Partial Class Form1
         '
         'RepeatXML
         '
-        Me.RepeatXML.Location = New System.Drawing.Point(489, 71)
+        Me.RepeatXML.Location = New System.Drawing.Point(553, 71)
         Me.RepeatXML.Name = "RepeatXML"
         Me.RepeatXML.Size = New System.Drawing.Size(80, 26)
         Me.RepeatXML.Text = "Repeat XML"
@@ -1019,19 +1045,20 @@ Partial Class Form1
         '
         'StopXML
         '
-        Me.StopXML.Location = New System.Drawing.Point(577, 71)
+        Me.StopXML.Location = New System.Drawing.Point(641, 71)
         Me.StopXML.Name = "StopXML"
         Me.StopXML.Size = New System.Drawing.Size(60, 26)
         Me.StopXML.Text = "Stop"
         Me.StopXML.UseVisualStyleBackColor = True
         '
-        'Label23
+        'Label156
         '
-        Me.Label23.Location = New System.Drawing.Point(645, 71)
-        Me.Label23.Name = "Label23"
-        Me.Label23.Size = New System.Drawing.Size(24, 20)
-        Me.Label23.Text = "(?)"
-        Me.Label23.ForeColor = System.Drawing.Color.Blue
+        Me.Label156.Location = New System.Drawing.Point(709, 71)
+        Me.Label156.Name = "Label156"
+        Me.Label156.Size = New System.Drawing.Size(24, 20)
+        Me.Label156.Text = "(?)"
+        Me.Label156.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.Label156, "Repeat XML sends the whole send box again every period (milliseconds) until Stop.")
         '
         'label6
         '
@@ -2261,6 +2288,7 @@ Partial Class Form1
         Me.label32.Size = New System.Drawing.Size(24, 20)
         Me.label32.Text = "(?)"
         Me.label32.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.label32, "Type the 8-character module ID (AA.BB.CC); the module firmware is read when it is complete. Double-click to pick a saved ID.")
         '
         'LabelEZIOFirmware1
         '
@@ -2871,6 +2899,7 @@ Partial Class Form1
         Me.Label36.Size = New System.Drawing.Size(24, 20)
         Me.Label36.Text = "(?)"
         Me.Label36.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.Label36, "Input drives output: the input switches its own output directly.")
         '
         'TimerOverrides
         '
@@ -2886,6 +2915,7 @@ Partial Class Form1
         Me.Label37.Size = New System.Drawing.Size(24, 20)
         Me.Label37.Text = "(?)"
         Me.Label37.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.Label37, "Timer overrides: the output timer overrides the input.")
         '
         'label41
         '
@@ -2982,6 +3012,7 @@ Partial Class Form1
         Me.Label46.Size = New System.Drawing.Size(24, 20)
         Me.Label46.Text = "(?)"
         Me.Label46.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.Label46, "The INSTEON commands (cmd1, cmd2) the input sends when it turns on and when it turns off, in hex.")
         '
         'GetALGBehavior
         '
@@ -3006,6 +3037,7 @@ Partial Class Form1
         Me.Label47.Size = New System.Drawing.Size(24, 20)
         Me.Label47.Text = "(?)"
         Me.Label47.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.Label47, "Get reads the behaviour of the selected input from the module; Set writes it.")
         '
         'groupBox20
         '
@@ -3520,6 +3552,7 @@ Partial Class Form1
         Me.Label166.Size = New System.Drawing.Size(24, 20)
         Me.Label166.Text = "(?)"
         Me.Label166.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.Label166, "Link database size: Small holds records from address 0FF8 down, Large from 3FF8 down.")
         '
         'label78
         '
@@ -3562,6 +3595,7 @@ Partial Class Form1
         Me.Label167.Size = New System.Drawing.Size(24, 20)
         Me.Label167.Text = "(?)"
         Me.Label167.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.Label167, "Links are listed from the record ""From record"" up to ""Max records""; a record with the end marker stops the list.")
         '
         'ListLinks
         '
@@ -3608,6 +3642,7 @@ Partial Class Form1
         Me.Label161.Size = New System.Drawing.Size(24, 20)
         Me.Label161.Text = "(?)"
         Me.Label161.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.Label161, "Record 0 adds the link in the first free slot; a record number (chosen by selecting a listed link) modifies that record.")
         '
         'label81
         '
@@ -3728,6 +3763,7 @@ Partial Class Form1
         Me.Label162.Size = New System.Drawing.Size(24, 20)
         Me.Label162.Text = "(?)"
         Me.Label162.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.Label162, "The linked device ID, the group and the three link data bytes, in hex.")
         '
         'GroupBox11
         '
@@ -3768,6 +3804,7 @@ Partial Class Form1
         Me.Label163.Size = New System.Drawing.Size(24, 20)
         Me.Label163.Text = "(?)"
         Me.Label163.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.Label163, "Read an XML device file, then select its <Device Rec> line to write its links to that module.")
         '
         'WriteXML_Button
         '
@@ -3784,6 +3821,7 @@ Partial Class Form1
         Me.Label164.Size = New System.Drawing.Size(24, 20)
         Me.Label164.Text = "(?)"
         Me.Label164.ForeColor = System.Drawing.Color.Blue
+        Me.ToolTip1.SetToolTip(Me.Label164, "Save the displayed link records as an XML device file.")
         '
         'LinksList
         '

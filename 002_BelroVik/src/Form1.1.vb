@@ -333,6 +333,11 @@ Partial Public Class Form1
     ''' flags and cmd1/cmd2 from the template fields.
     ''' </summary>
     Sub UpdateTemplate(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBox_Templates.SelectedIndexChanged, TextBoxDest.TextChanged, TextBox_C1C2.TextChanged, TextBox_Flags.TextChanged
+        ' The first use of the templates in a run shows how they work, once.
+        If Not ShowedTemplateHelp And ComboBox_Templates.Text <> "" Then
+            ShowedTemplateHelp = True
+            MsgBox(ToolTip1.GetToolTip(LabelHelp1), MsgBoxStyle.Information, "Templates")
+        End If
         If ComboBox_Templates.Text = "SndIns" Then
             Dim c1c2 As String = TextBox_C1C2.Text.PadRight(4)
             senddata.Text = SndInsCommand(TextBoxDest.Text, TextBox_Flags.Text, c1c2.Substring(0, 2), c1c2.Substring(2, 2))
