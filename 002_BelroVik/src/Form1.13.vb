@@ -8,6 +8,20 @@ Partial Public Class Form1
     ''' </summary>
     Const CodeRecordBase As Short = 64
 
+    ''' <summary>
+    ''' Clears every state machine before a module's own starts from idle; False, with a
+    ''' message, when the module has no ID.
+    ''' </summary>
+    Private Function Starting(ByVal id As TextBox) As Boolean
+        If id.Text = "" Then
+            SetText(StatusStrip1, ToolStrip_MessageBar, "Error - No ID set")
+            Return False
+        End If
+        DisableAllStateMachines()
+        SetText(StatusStrip1, ToolStrip_MessageBar, "busy")
+        Return True
+    End Function
+
 #Region "EZX10RF"
     Private Sub EZX10RFID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EZX10RFID.TextChanged
         SetText(EZX10RFMsg, EZX10RFMsg, "Not Connected")
@@ -18,18 +32,10 @@ Partial Public Class Form1
         End If
     End Sub
 
-    ''' <summary>
-    ''' Makes the EZX10RF state machine the active one, from idle; False when no ID is set.
-    ''' </summary>
     Private Function StartEZX10RF() As Boolean
-        If EZX10RFID.Text = "" Then
-            SetText(StatusStrip1, ToolStrip_MessageBar, "Error - No ID set for EZX10RF")
-            Return False
-        End If
-        DisableAllStateMachines()
+        If Not Starting(EZX10RFID) Then Return False
         ResetX10RFState()
         EZX10RFState.Active = True
-        SetText(StatusStrip1, ToolStrip_MessageBar, "busy")
         Return True
     End Function
 
@@ -82,14 +88,9 @@ Partial Public Class Form1
     End Sub
 
     Private Function StartEZSnsRF() As Boolean
-        If EZSnsRFID.Text = "" Then
-            SetText(StatusStrip1, ToolStrip_MessageBar, "Error - No ID set for EZSnsRF")
-            Return False
-        End If
-        DisableAllStateMachines()
+        If Not Starting(EZSnsRFID) Then Return False
         ResetSnsRFState()
         EZSnsRFState.Active = True
-        SetText(StatusStrip1, ToolStrip_MessageBar, "busy")
         Return True
     End Function
 
@@ -130,14 +131,9 @@ Partial Public Class Form1
     End Sub
 
     Private Function StartEZUIRT() As Boolean
-        If EZUIRTID.Text = "" Then
-            SetText(StatusStrip1, ToolStrip_MessageBar, "Error - No ID set for EZUIRT")
-            Return False
-        End If
-        DisableAllStateMachines()
+        If Not Starting(EZUIRTID) Then Return False
         ResetEZUIRTState()
         EZUIRTState.Active = True
-        SetText(StatusStrip1, ToolStrip_MessageBar, "busy")
         Return True
     End Function
 
