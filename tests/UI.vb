@@ -94,6 +94,8 @@ Public Module UI
     Public Sub WaitReady(ByVal form As Form, Optional ByVal seconds As Integer = 20)
         Pump(100)
         WaitFor(Function() Status(form) = "ready", seconds, "ready")
+        ' Some sequences say "ready" as they send their last byte: let it reach the module.
+        Pump(200)
     End Sub
 
     Public Function Status(ByVal form As Form) As String
