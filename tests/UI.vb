@@ -120,7 +120,7 @@ Public Module Hosts
         Bridge = New EZBridgeStandIn()
         Bridge.Start(BridgePort)
         GeocoderStandIn.Start(GeocoderPort)
-        My.MySettings.Default.GeocodeURL = "http://127.0.0.1:" & GeocoderPort & "/geocode?location="
+        My.MySettings.Default("GeocodeURL") = "http://127.0.0.1:" & GeocoderPort & "/geocode?location="
     End Sub
 
     ''' <summary>Starts Form1 and connects it to the EZBridge stand-in as the user does.</summary>

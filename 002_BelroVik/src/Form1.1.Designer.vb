@@ -1188,7 +1188,7 @@ Partial Class Form1
         '
         'SetLatLong
         '
-        Me.SetLatLong.Location = New System.Drawing.Point(726, 20)
+        Me.SetLatLong.Location = New System.Drawing.Point(8, 54)
         Me.SetLatLong.Name = "SetLatLong"
         Me.SetLatLong.Size = New System.Drawing.Size(92, 26)
         Me.SetLatLong.Text = "Set lat/long"
@@ -1199,7 +1199,7 @@ Partial Class Form1
         Me.groupBox27.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label13, Me.Address, Me.Lookup, Me.Label14, Me.Latitude, Me.Label15, Me.Longitude, Me.SetLatLong})
         Me.groupBox27.Location = New System.Drawing.Point(8, 74)
         Me.groupBox27.Name = "groupBox27"
-        Me.groupBox27.Size = New System.Drawing.Size(830, 58)
+        Me.groupBox27.Size = New System.Drawing.Size(730, 92)
         Me.groupBox27.Text = "Location"
         '
         'Label16
@@ -1235,7 +1235,7 @@ Partial Class Form1
         'groupBox26
         '
         Me.groupBox26.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label16, Me.TimeZoneSelection, Me.DaylightSavingsTime, Me.SetTimeZone})
-        Me.groupBox26.Location = New System.Drawing.Point(8, 140)
+        Me.groupBox26.Location = New System.Drawing.Point(8, 174)
         Me.groupBox26.Name = "groupBox26"
         Me.groupBox26.Size = New System.Drawing.Size(549, 58)
         Me.groupBox26.Text = "Time zone"
@@ -1279,7 +1279,7 @@ Partial Class Form1
         'groupBox24
         '
         Me.groupBox24.Controls.AddRange(New System.Windows.Forms.Control() {Me.EZBridgeCompTime, Me.SetEZBridgeTime, Me.Label17, Me.textBox7, Me.NTPServer})
-        Me.groupBox24.Location = New System.Drawing.Point(8, 206)
+        Me.groupBox24.Location = New System.Drawing.Point(8, 240)
         Me.groupBox24.Name = "groupBox24"
         Me.groupBox24.Size = New System.Drawing.Size(740, 58)
         Me.groupBox24.Text = "Clock"
@@ -1295,7 +1295,7 @@ Partial Class Form1
         'groupBox28
         '
         Me.groupBox28.Controls.AddRange(New System.Windows.Forms.Control() {Me.UpgradeModule})
-        Me.groupBox28.Location = New System.Drawing.Point(8, 272)
+        Me.groupBox28.Location = New System.Drawing.Point(8, 306)
         Me.groupBox28.Name = "groupBox28"
         Me.groupBox28.Size = New System.Drawing.Size(204, 58)
         Me.groupBox28.Text = "Upgrade"
@@ -2021,7 +2021,7 @@ Partial Class Form1
         '
         'SetPLCLocation
         '
-        Me.SetPLCLocation.Location = New System.Drawing.Point(726, 20)
+        Me.SetPLCLocation.Location = New System.Drawing.Point(8, 54)
         Me.SetPLCLocation.Name = "SetPLCLocation"
         Me.SetPLCLocation.Size = New System.Drawing.Size(116, 26)
         Me.SetPLCLocation.Text = "Set PLC location"
@@ -2032,12 +2032,12 @@ Partial Class Form1
         Me.GroupBox5.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label73, Me.PLCAddress, Me.PLCLookupAddress, Me.Label74, Me.SetPLCLatitude, Me.Label77, Me.SetPLCLongitude, Me.SetPLCLocation})
         Me.GroupBox5.Location = New System.Drawing.Point(8, 104)
         Me.GroupBox5.Name = "GroupBox5"
-        Me.GroupBox5.Size = New System.Drawing.Size(854, 58)
+        Me.GroupBox5.Size = New System.Drawing.Size(730, 92)
         Me.GroupBox5.Text = "Location"
         '
         'DownloadTimerCoreApp
         '
-        Me.DownloadTimerCoreApp.Location = New System.Drawing.Point(8, 170)
+        Me.DownloadTimerCoreApp.Location = New System.Drawing.Point(8, 204)
         Me.DownloadTimerCoreApp.Name = "DownloadTimerCoreApp"
         Me.DownloadTimerCoreApp.Size = New System.Drawing.Size(158, 26)
         Me.DownloadTimerCoreApp.Text = "Download timer core app"
@@ -2396,14 +2396,14 @@ Partial Class Form1
         '
         'Label96
         '
-        Me.Label96.Location = New System.Drawing.Point(728, 23)
+        Me.Label96.Location = New System.Drawing.Point(8, 57)
         Me.Label96.Name = "Label96"
         Me.Label96.Size = New System.Drawing.Size(62, 18)
         Me.Label96.Text = "Output 7"
         '
         'Activate07
         '
-        Me.Activate07.Location = New System.Drawing.Point(790, 20)
+        Me.Activate07.Location = New System.Drawing.Point(70, 54)
         Me.Activate07.Name = "Activate07"
         Me.Activate07.Size = New System.Drawing.Size(50, 26)
         Me.Activate07.Text = "On"
@@ -2411,14 +2411,14 @@ Partial Class Form1
         '
         'Label97
         '
-        Me.Label97.Location = New System.Drawing.Point(8, 57)
+        Me.Label97.Location = New System.Drawing.Point(128, 57)
         Me.Label97.Name = "Label97"
         Me.Label97.Size = New System.Drawing.Size(62, 18)
         Me.Label97.Text = "Output 8"
         '
         'Activate08
         '
-        Me.Activate08.Location = New System.Drawing.Point(70, 54)
+        Me.Activate08.Location = New System.Drawing.Point(190, 54)
         Me.Activate08.Name = "Activate08"
         Me.Activate08.Size = New System.Drawing.Size(50, 26)
         Me.Activate08.Text = "On"
@@ -2467,7 +2467,7 @@ Partial Class Form1
         Me.groupBox17.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label90, Me.Activate01, Me.Label91, Me.Activate02, Me.Label92, Me.Activate03, Me.Label93, Me.Activate04, Me.Label94, Me.Activate05, Me.Label95, Me.Activate06, Me.Label96, Me.Activate07, Me.Label97, Me.Activate08, Me.AllON, Me.AllOff, Me.Label98, Me.OutportValue, Me.OutPort})
         Me.groupBox17.Location = New System.Drawing.Point(8, 8)
         Me.groupBox17.Name = "groupBox17"
-        Me.groupBox17.Size = New System.Drawing.Size(383, 126)
+        Me.groupBox17.Size = New System.Drawing.Size(732, 126)
         Me.groupBox17.Text = "Outputs"
         '
         'RefreshInputs
@@ -2564,28 +2564,28 @@ Partial Class Form1
         '
         'I7Label
         '
-        Me.I7Label.Location = New System.Drawing.Point(726, 20)
+        Me.I7Label.Location = New System.Drawing.Point(8, 54)
         Me.I7Label.Name = "I7Label"
         Me.I7Label.Size = New System.Drawing.Size(55, 20)
         Me.I7Label.Text = "Input 7"
         '
         'Input7Val
         '
-        Me.Input7Val.Location = New System.Drawing.Point(789, 20)
+        Me.Input7Val.Location = New System.Drawing.Point(71, 54)
         Me.Input7Val.Name = "Input7Val"
         Me.Input7Val.Size = New System.Drawing.Size(30, 20)
         Me.Input7Val.Text = "-"
         '
         'I8Label
         '
-        Me.I8Label.Location = New System.Drawing.Point(8, 54)
+        Me.I8Label.Location = New System.Drawing.Point(109, 54)
         Me.I8Label.Name = "I8Label"
         Me.I8Label.Size = New System.Drawing.Size(55, 20)
         Me.I8Label.Text = "Input 8"
         '
         'Input8Val
         '
-        Me.Input8Val.Location = New System.Drawing.Point(71, 54)
+        Me.Input8Val.Location = New System.Drawing.Point(172, 54)
         Me.Input8Val.Name = "Input8Val"
         Me.Input8Val.Size = New System.Drawing.Size(30, 20)
         Me.Input8Val.Text = "-"
@@ -2640,7 +2640,7 @@ Partial Class Form1
         Me.groupBox15.Controls.AddRange(New System.Windows.Forms.Control() {Me.RefreshInputs, Me.I1Label, Me.Input1Val, Me.I2Label, Me.Input2Val, Me.I3Label, Me.Input3Val, Me.I4Label, Me.Input4Val, Me.I5Label, Me.Input5Val, Me.I6Label, Me.Input6Val, Me.I7Label, Me.Input7Val, Me.I8Label, Me.Input8Val, Me.RefreshSensor, Me.SensorDataVal, Me.RefreshAnalog1, Me.ADDataVal, Me.RefreshAnalog2, Me.ADDataVal1})
         Me.groupBox15.Location = New System.Drawing.Point(8, 142)
         Me.groupBox15.Name = "groupBox15"
-        Me.groupBox15.Size = New System.Drawing.Size(576, 120)
+        Me.groupBox15.Size = New System.Drawing.Size(730, 120)
         Me.groupBox15.Text = "Inputs"
         '
         'StartDiag
@@ -2933,28 +2933,28 @@ Partial Class Form1
         '
         'label42
         '
-        Me.label42.Location = New System.Drawing.Point(694, 23)
+        Me.label42.Location = New System.Drawing.Point(8, 55)
         Me.label42.Name = "label42"
         Me.label42.Size = New System.Drawing.Size(90, 18)
         Me.label42.Text = "Analog level"
         '
         'ALGIn
         '
-        Me.ALGIn.Location = New System.Drawing.Point(784, 20)
+        Me.ALGIn.Location = New System.Drawing.Point(98, 52)
         Me.ALGIn.Name = "ALGIn"
         Me.ALGIn.Size = New System.Drawing.Size(60, 20)
         Me.ALGIn.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         '
         'label43
         '
-        Me.label43.Location = New System.Drawing.Point(8, 55)
+        Me.label43.Location = New System.Drawing.Point(8, 83)
         Me.label43.Name = "label43"
         Me.label43.Size = New System.Drawing.Size(55, 18)
         Me.label43.Text = "On cmd1"
         '
         'HCmd1In
         '
-        Me.HCmd1In.Location = New System.Drawing.Point(63, 52)
+        Me.HCmd1In.Location = New System.Drawing.Point(63, 80)
         Me.HCmd1In.Name = "HCmd1In"
         Me.HCmd1In.Size = New System.Drawing.Size(60, 20)
         Me.HCmd1In.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
@@ -2962,14 +2962,14 @@ Partial Class Form1
         '
         'label44
         '
-        Me.label44.Location = New System.Drawing.Point(131, 55)
+        Me.label44.Location = New System.Drawing.Point(131, 83)
         Me.label44.Name = "label44"
         Me.label44.Size = New System.Drawing.Size(55, 18)
         Me.label44.Text = "On cmd2"
         '
         'HCmd2In
         '
-        Me.HCmd2In.Location = New System.Drawing.Point(186, 52)
+        Me.HCmd2In.Location = New System.Drawing.Point(186, 80)
         Me.HCmd2In.Name = "HCmd2In"
         Me.HCmd2In.Size = New System.Drawing.Size(60, 20)
         Me.HCmd2In.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
@@ -2977,14 +2977,14 @@ Partial Class Form1
         '
         'label45
         '
-        Me.label45.Location = New System.Drawing.Point(254, 55)
+        Me.label45.Location = New System.Drawing.Point(254, 83)
         Me.label45.Name = "label45"
         Me.label45.Size = New System.Drawing.Size(62, 18)
         Me.label45.Text = "Off cmd1"
         '
         'LCmd1In
         '
-        Me.LCmd1In.Location = New System.Drawing.Point(316, 52)
+        Me.LCmd1In.Location = New System.Drawing.Point(316, 80)
         Me.LCmd1In.Name = "LCmd1In"
         Me.LCmd1In.Size = New System.Drawing.Size(60, 20)
         Me.LCmd1In.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
@@ -2992,14 +2992,14 @@ Partial Class Form1
         '
         'label50
         '
-        Me.label50.Location = New System.Drawing.Point(384, 55)
+        Me.label50.Location = New System.Drawing.Point(384, 83)
         Me.label50.Name = "label50"
         Me.label50.Size = New System.Drawing.Size(62, 18)
         Me.label50.Text = "Off cmd2"
         '
         'LCmd2In
         '
-        Me.LCmd2In.Location = New System.Drawing.Point(446, 52)
+        Me.LCmd2In.Location = New System.Drawing.Point(446, 80)
         Me.LCmd2In.Name = "LCmd2In"
         Me.LCmd2In.Size = New System.Drawing.Size(60, 20)
         Me.LCmd2In.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
@@ -3007,7 +3007,7 @@ Partial Class Form1
         '
         'Label46
         '
-        Me.Label46.Location = New System.Drawing.Point(514, 52)
+        Me.Label46.Location = New System.Drawing.Point(514, 80)
         Me.Label46.Name = "Label46"
         Me.Label46.Size = New System.Drawing.Size(24, 20)
         Me.Label46.Text = "(?)"
@@ -3016,7 +3016,7 @@ Partial Class Form1
         '
         'GetALGBehavior
         '
-        Me.GetALGBehavior.Location = New System.Drawing.Point(546, 52)
+        Me.GetALGBehavior.Location = New System.Drawing.Point(546, 80)
         Me.GetALGBehavior.Name = "GetALGBehavior"
         Me.GetALGBehavior.Size = New System.Drawing.Size(60, 26)
         Me.GetALGBehavior.Text = "Get"
@@ -3024,7 +3024,7 @@ Partial Class Form1
         '
         'SetALGBehavior
         '
-        Me.SetALGBehavior.Location = New System.Drawing.Point(614, 52)
+        Me.SetALGBehavior.Location = New System.Drawing.Point(614, 80)
         Me.SetALGBehavior.Name = "SetALGBehavior"
         Me.SetALGBehavior.Size = New System.Drawing.Size(60, 26)
         Me.SetALGBehavior.Text = "Set"
@@ -3032,7 +3032,7 @@ Partial Class Form1
         '
         'Label47
         '
-        Me.Label47.Location = New System.Drawing.Point(682, 52)
+        Me.Label47.Location = New System.Drawing.Point(682, 80)
         Me.Label47.Name = "Label47"
         Me.Label47.Size = New System.Drawing.Size(24, 20)
         Me.Label47.Text = "(?)"
@@ -3044,7 +3044,7 @@ Partial Class Form1
         Me.groupBox20.Controls.AddRange(New System.Windows.Forms.Control() {Me.label40, Me.GetSetSelection, Me.IOx, Me.Label36, Me.TimerOverrides, Me.Label37, Me.label41, Me.InpTmr, Me.label42, Me.ALGIn, Me.label43, Me.HCmd1In, Me.label44, Me.HCmd2In, Me.label45, Me.LCmd1In, Me.label50, Me.LCmd2In, Me.Label46, Me.GetALGBehavior, Me.SetALGBehavior, Me.Label47})
         Me.groupBox20.Location = New System.Drawing.Point(8, 140)
         Me.groupBox20.Name = "groupBox20"
-        Me.groupBox20.Size = New System.Drawing.Size(856, 90)
+        Me.groupBox20.Size = New System.Drawing.Size(718, 118)
         Me.groupBox20.Text = "Input group behaviour"
         '
         'Analog0
@@ -3131,7 +3131,7 @@ Partial Class Form1
         'groupBox23
         '
         Me.groupBox23.Controls.AddRange(New System.Windows.Forms.Control() {Me.Analog0, Me.Analog1, Me.InputDebounce, Me.OneW, Me.Timerinseconds, Me.OutChangeBroadcast, Me.OutputTimers, Me.ReadConf, Me.WriteConfByte, Me.MakePermanent, Me.button4})
-        Me.groupBox23.Location = New System.Drawing.Point(8, 238)
+        Me.groupBox23.Location = New System.Drawing.Point(8, 266)
         Me.groupBox23.Name = "groupBox23"
         Me.groupBox23.Size = New System.Drawing.Size(790, 90)
         Me.groupBox23.Text = "Configuration byte"
@@ -3214,7 +3214,7 @@ Partial Class Form1
         '
         'ActivateZone08
         '
-        Me.ActivateZone08.Location = New System.Drawing.Point(729, 20)
+        Me.ActivateZone08.Location = New System.Drawing.Point(8, 54)
         Me.ActivateZone08.Name = "ActivateZone08"
         Me.ActivateZone08.Size = New System.Drawing.Size(95, 26)
         Me.ActivateZone08.Text = "Run Zone 8"
@@ -3225,7 +3225,7 @@ Partial Class Form1
         Me.GroupBox3.Controls.AddRange(New System.Windows.Forms.Control() {Me.ActivateZone01, Me.ActivateZone02, Me.ActivateZone03, Me.ActivateZone04, Me.ActivateZone05, Me.ActivateZone06, Me.ActivateZone07, Me.ActivateZone08})
         Me.GroupBox3.Location = New System.Drawing.Point(8, 36)
         Me.GroupBox3.Name = "GroupBox3"
-        Me.GroupBox3.Size = New System.Drawing.Size(836, 58)
+        Me.GroupBox3.Size = New System.Drawing.Size(733, 92)
         Me.GroupBox3.Text = "Zones"
         '
         'RunProgram1
@@ -3279,7 +3279,7 @@ Partial Class Form1
         'GroupBox4
         '
         Me.GroupBox4.Controls.AddRange(New System.Windows.Forms.Control() {Me.RunProgram1, Me.RunProgram2, Me.RunProgram3, Me.RunProgram4, Me.SkipBack, Me.SkipFwd})
-        Me.GroupBox4.Location = New System.Drawing.Point(8, 102)
+        Me.GroupBox4.Location = New System.Drawing.Point(8, 136)
         Me.GroupBox4.Name = "GroupBox4"
         Me.GroupBox4.Size = New System.Drawing.Size(606, 58)
         Me.GroupBox4.Text = "Programs"
@@ -3430,9 +3430,9 @@ Partial Class Form1
         'GroupBox2
         '
         Me.GroupBox2.Controls.AddRange(New System.Windows.Forms.Control() {Me.label54, Me.Combo_ZoneRunTimeSelect, Me.Button_EZRainGet, Me.Button_StoreEZRain, Me.label61, Me.Numeric_Zone1, Me.label62, Me.Numeric_Zone2, Me.label63, Me.Numeric_Zone3, Me.label64, Me.Numeric_Zone4, Me.label65, Me.Numeric_Zone5, Me.label66, Me.Numeric_Zone6, Me.label67, Me.Numeric_Zone7, Me.label68, Me.Numeric_Zone8})
-        Me.GroupBox2.Location = New System.Drawing.Point(8, 168)
+        Me.GroupBox2.Location = New System.Drawing.Point(8, 202)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(361, 114)
+        Me.GroupBox2.Size = New System.Drawing.Size(789, 114)
         Me.GroupBox2.Text = "Zone run times"
         '
         'EZRainRestoreDefaults
@@ -3510,7 +3510,7 @@ Partial Class Form1
         'GroupBox10
         '
         Me.GroupBox10.Controls.AddRange(New System.Windows.Forms.Control() {Me.EZRainRestoreDefaults, Me.pumpcnfg, Me.ValveCnfg, Me.EZRainEnableMsgBroadcast, Me.EZRainDisableMsgBroadcast, Me.EZRainInhibitOn, Me.EZRainInhibitOff, Me.EZRainDiagON, Me.EZRainDiagOFF})
-        Me.GroupBox10.Location = New System.Drawing.Point(8, 290)
+        Me.GroupBox10.Location = New System.Drawing.Point(8, 324)
         Me.GroupBox10.Name = "GroupBox10"
         Me.GroupBox10.Size = New System.Drawing.Size(478, 92)
         Me.GroupBox10.Text = "Configuration"
@@ -3599,7 +3599,7 @@ Partial Class Form1
         '
         'ListLinks
         '
-        Me.ListLinks.Location = New System.Drawing.Point(726, 8)
+        Me.ListLinks.Location = New System.Drawing.Point(8, 37)
         Me.ListLinks.Name = "ListLinks"
         Me.ListLinks.Size = New System.Drawing.Size(80, 26)
         Me.ListLinks.Text = "List links"
@@ -3768,14 +3768,14 @@ Partial Class Form1
         'GroupBox11
         '
         Me.GroupBox11.Controls.AddRange(New System.Windows.Forms.Control() {Me.AddLinkController, Me.AddLinkResponder, Me.label80, Me.RecordNumberBox, Me.Label161, Me.label81, Me.AddLinkHID, Me.Label100, Me.AddLinkMID, Me.Label101, Me.AddLinkLID, Me.Label102, Me.AddLinkGI, Me.Label103, Me.AddLinkHLD, Me.Label104, Me.AddLinkMLD, Me.Label105, Me.AddLinkLLD, Me.Label162})
-        Me.GroupBox11.Location = New System.Drawing.Point(8, 42)
+        Me.GroupBox11.Location = New System.Drawing.Point(8, 71)
         Me.GroupBox11.Name = "GroupBox11"
         Me.GroupBox11.Size = New System.Drawing.Size(667, 84)
         Me.GroupBox11.Text = "Link record"
         '
         'AddLink
         '
-        Me.AddLink.Location = New System.Drawing.Point(8, 134)
+        Me.AddLink.Location = New System.Drawing.Point(8, 163)
         Me.AddLink.Name = "AddLink"
         Me.AddLink.Size = New System.Drawing.Size(122, 26)
         Me.AddLink.Text = "Add / modify link"
@@ -3783,7 +3783,7 @@ Partial Class Form1
         '
         'DeleteLink
         '
-        Me.DeleteLink.Location = New System.Drawing.Point(138, 134)
+        Me.DeleteLink.Location = New System.Drawing.Point(138, 163)
         Me.DeleteLink.Name = "DeleteLink"
         Me.DeleteLink.Size = New System.Drawing.Size(140, 26)
         Me.DeleteLink.Text = "Delete selected link"
@@ -3791,7 +3791,7 @@ Partial Class Form1
         '
         'ReadXML_Button
         '
-        Me.ReadXML_Button.Location = New System.Drawing.Point(286, 134)
+        Me.ReadXML_Button.Location = New System.Drawing.Point(286, 163)
         Me.ReadXML_Button.Name = "ReadXML_Button"
         Me.ReadXML_Button.Size = New System.Drawing.Size(140, 26)
         Me.ReadXML_Button.Text = "Read XML device file"
@@ -3799,7 +3799,7 @@ Partial Class Form1
         '
         'Label163
         '
-        Me.Label163.Location = New System.Drawing.Point(434, 134)
+        Me.Label163.Location = New System.Drawing.Point(434, 163)
         Me.Label163.Name = "Label163"
         Me.Label163.Size = New System.Drawing.Size(24, 20)
         Me.Label163.Text = "(?)"
@@ -3808,7 +3808,7 @@ Partial Class Form1
         '
         'WriteXML_Button
         '
-        Me.WriteXML_Button.Location = New System.Drawing.Point(466, 134)
+        Me.WriteXML_Button.Location = New System.Drawing.Point(466, 163)
         Me.WriteXML_Button.Name = "WriteXML_Button"
         Me.WriteXML_Button.Size = New System.Drawing.Size(152, 26)
         Me.WriteXML_Button.Text = "Save displayed records"
@@ -3816,7 +3816,7 @@ Partial Class Form1
         '
         'Label164
         '
-        Me.Label164.Location = New System.Drawing.Point(626, 134)
+        Me.Label164.Location = New System.Drawing.Point(626, 163)
         Me.Label164.Name = "Label164"
         Me.Label164.Size = New System.Drawing.Size(24, 20)
         Me.Label164.Text = "(?)"
@@ -3825,7 +3825,7 @@ Partial Class Form1
         '
         'LinksList
         '
-        Me.LinksList.Location = New System.Drawing.Point(8, 168)
+        Me.LinksList.Location = New System.Drawing.Point(8, 197)
         Me.LinksList.Name = "LinksList"
         Me.LinksList.Size = New System.Drawing.Size(940, 300)
         '
@@ -4215,7 +4215,7 @@ Partial Class Form1
         '
         'X10FilterUnit16
         '
-        Me.X10FilterUnit16.Location = New System.Drawing.Point(788, 54)
+        Me.X10FilterUnit16.Location = New System.Drawing.Point(8, 86)
         Me.X10FilterUnit16.Name = "X10FilterUnit16"
         Me.X10FilterUnit16.Size = New System.Drawing.Size(44, 24)
         Me.X10FilterUnit16.Text = "16"
@@ -4225,7 +4225,7 @@ Partial Class Form1
         Me.GroupBox35.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label118, Me.FilterHouseID, Me.EZX10RFFilterRead, Me.EZX10RFFilterWrite, Me.X10FilterUnit1, Me.X10FilterUnit2, Me.X10FilterUnit3, Me.X10FilterUnit4, Me.X10FilterUnit5, Me.X10FilterUnit6, Me.X10FilterUnit7, Me.X10FilterUnit8, Me.X10FilterUnit9, Me.X10FilterUnit10, Me.X10FilterUnit11, Me.X10FilterUnit12, Me.X10FilterUnit13, Me.X10FilterUnit14, Me.X10FilterUnit15, Me.X10FilterUnit16})
         Me.GroupBox35.Location = New System.Drawing.Point(8, 134)
         Me.GroupBox35.Name = "GroupBox35"
-        Me.GroupBox35.Size = New System.Drawing.Size(844, 90)
+        Me.GroupBox35.Size = New System.Drawing.Size(792, 122)
         Me.GroupBox35.Text = "X10 filter"
         '
         'RefreshLastUnitActivated
@@ -4254,7 +4254,7 @@ Partial Class Form1
         'GroupBox36
         '
         Me.GroupBox36.Controls.AddRange(New System.Windows.Forms.Control() {Me.RefreshLastUnitActivated, Me.Label_LastUnitActivated, Me.EZX10RF_RestoreFactoryConfiguration})
-        Me.GroupBox36.Location = New System.Drawing.Point(8, 232)
+        Me.GroupBox36.Location = New System.Drawing.Point(8, 264)
         Me.GroupBox36.Name = "GroupBox36"
         Me.GroupBox36.Size = New System.Drawing.Size(424, 58)
         Me.GroupBox36.Text = "Last unit"
@@ -4755,7 +4755,7 @@ Partial Class Form1
         '
         'ClearReceivedTraffic
         '
-        Me.ClearReceivedTraffic.Location = New System.Drawing.Point(436, 8)
+        Me.ClearReceivedTraffic.Location = New System.Drawing.Point(8, 42)
         Me.ClearReceivedTraffic.Name = "ClearReceivedTraffic"
         Me.ClearReceivedTraffic.Size = New System.Drawing.Size(420, 26)
         Me.ClearReceivedTraffic.Text = "Clear received"
@@ -4763,14 +4763,14 @@ Partial Class Form1
         '
         'SentInsteonTraffic
         '
-        Me.SentInsteonTraffic.Location = New System.Drawing.Point(8, 42)
+        Me.SentInsteonTraffic.Location = New System.Drawing.Point(8, 76)
         Me.SentInsteonTraffic.Name = "SentInsteonTraffic"
         Me.SentInsteonTraffic.Size = New System.Drawing.Size(420, 400)
         Me.SentInsteonTraffic.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.Vertical
         '
         'ReceivedInsteonTraffic
         '
-        Me.ReceivedInsteonTraffic.Location = New System.Drawing.Point(436, 42)
+        Me.ReceivedInsteonTraffic.Location = New System.Drawing.Point(8, 484)
         Me.ReceivedInsteonTraffic.Name = "ReceivedInsteonTraffic"
         Me.ReceivedInsteonTraffic.Size = New System.Drawing.Size(420, 400)
         Me.ReceivedInsteonTraffic.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.Vertical

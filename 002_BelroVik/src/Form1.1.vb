@@ -44,7 +44,10 @@ Partial Public Class Form1
         If IO.File.Exists("ipaddr.cfg") Then Field_EZBridgeIP.Text = IO.File.ReadAllLines("ipaddr.cfg")(0)
         If IO.File.Exists("logging.cfg") Then CheckBox_Logging.Checked = (IO.File.ReadAllText("logging.cfg").Trim = "TRUE")
         If IO.File.Exists("EZIOModel") Then ComboBox3.SelectedIndex = ComboBox3.Items.IndexOf(IO.File.ReadAllText("EZIOModel"))
+        ' The restored EZIO ID is shown without querying a module that nothing is connected to yet.
+        RemoveHandler field_EZIOModuleID1.TextChanged, AddressOf field_EZIOModuleID1_TextChanged
         If IO.File.Exists("EZIOID") Then field_EZIOModuleID1.Text = IO.File.ReadAllText("EZIOID")
+        AddHandler field_EZIOModuleID1.TextChanged, AddressOf field_EZIOModuleID1_TextChanged
         If IO.File.Exists("LINKMGRID") Then modulelinkid.Text = IO.File.ReadAllText("LINKMGRID")
         LoadSavedIDs()
     End Sub

@@ -44,16 +44,13 @@ Namespace My
             End Get
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("http://api.local.yahoo.com/MapsService/V1/geocode?appid=YOUR_APP_ID&location=")>  _
-        Public Property GeocodeURL() As String
+        Public ReadOnly Property GeocodeURL() As String
             Get
                 Return CType(Me("GeocodeURL"),String)
             End Get
-            Set
-                Me("GeocodeURL") = value
-            End Set
         End Property
     End Class
 End Namespace
