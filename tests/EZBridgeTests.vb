@@ -47,7 +47,7 @@ Public Class EZBridgeTests
         StartHosts()
         Dim form = Start()
         For Each file In {"FindEZBridge.exe"}
-            IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, file), file)
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(EZBridgeTests).Assembly.Location), file), file)
         Next
         Click(form, "Button_FindEZBridge")
         Assert.Equal("127.0.0.1", Ctl(form, "Field_EZBridgeIP").Text)
