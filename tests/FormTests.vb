@@ -19,7 +19,8 @@ Public Class FormTests
         form.Close()
     End Sub
 
-    ' J33: a good ID is added and saved, a malformed one refused; a column click sorts.
+    ' J33: a good ID is added and saved, a malformed one refused; a column click sorts; a double-click
+    ' on a module ID field picks a saved ID.
     <Fact>
     Public Sub SavedIDsAddRefuseAndSort()
         Dim form = Start()
@@ -35,6 +36,10 @@ Public Class FormTests
         Assert.Equal("attic", list.Items(0).SubItems(1).Text)
         Raise(list, "OnColumnClick", New ColumnClickEventArgs(1))
         Assert.Equal("porch", list.Items(0).SubItems(1).Text)
+        For Each field In {"TextBoxDest", "EZUIRTID", "PLCTimerDeviceID"}
+            Raise(Ctl(form, field), "OnDoubleClick", EventArgs.Empty)
+            Assert.Equal("0B.00.01", Ctl(form, field).Text)
+        Next
         form.Close()
         form = Start(False)
         Assert.Equal(2, CType(Ctl(form, "listviewSavedDeviceIDs"), ListView).Items.Count)

@@ -43,6 +43,11 @@ Public Module UI
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = Answer
                 f.Close()
+            ElseIf TypeOf f Is BelroVik.IDpick AndAlso f.Visible Then
+                ' The ID picker: the user chooses the first saved ID and clicks OK.
+                Dim list = CType(f.Controls("listviewPickID"), ListView)
+                list.Items(0).Selected = True
+                CType(f.Controls("btnPickOK"), Button).PerformClick()
             ElseIf f.GetType().Name = "DialogForm" AndAlso FileToPick IsNot Nothing Then
                 Dim controls = f.Controls.Cast(Of Control)()
                 controls.Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = FileToPick
