@@ -270,15 +270,20 @@ Partial Public Class Form1
             Me.Invoke(d, New Object() {value, MSB})
         Else
             For bit As Integer = 0 To 7
-                CType(Me.Controls.Find("X10FilterUnit" & (MSB * 8 + bit + 1), True)(0), CheckBox).Checked = ((value >> bit) And 1) = 1
+                X10FilterUnit(MSB * 8 + bit + 1).Checked = ((value >> bit) And 1) = 1
             Next
         End If
     End Sub
 
+    ''' <summary>The box of X10 unit n (1 to 16) in the filter.</summary>
+    Private Function X10FilterUnit(ByVal n As Integer) As CheckBox
+        Return CType(Me.Controls.Find("X10FilterUnit" & n, True)(0), CheckBox)
+    End Function
+
     Function GetX10Filter(ByVal MSB As Short) As Short
         Dim value As Short = 0
         For bit As Integer = 0 To 7
-            If CType(Me.Controls.Find("X10FilterUnit" & (MSB * 8 + bit + 1), True)(0), CheckBox).Checked Then value = value Or (1 << bit)
+            If X10FilterUnit(MSB * 8 + bit + 1).Checked Then value = value Or (1 << bit)
         Next
         Return value
     End Function
