@@ -67,7 +67,8 @@ Public Class EZBridgeTests
         form.Close()
     End Sub
 
-    ' J7, J9: passwords must match; once security is on, a command without the password is refused.
+    ' J7, J9: passwords must match; once security is on, a settings command without the password is
+    ' refused, other commands are not, and Set security unticked with the password turns it off.
     <Fact>
     Public Sub SecurityAndSettingsCommands()
         Dim form = StartOnBridge()
@@ -83,11 +84,17 @@ Public Class EZBridgeTests
         CType(Ctl(form, "TimeZoneSelection"), ComboBox).SelectedIndex = 1
         Click(form, "SetTimeZone")
         WaitFor(Function() Received(form).Contains("<Command>SetTimeZone</Command><Status>OK"), 10, "time zone set")
+        Click(form, "EZBridgeListTimers")
+        WaitFor(Function() Received(form).Contains("<Command>LstTimers</Command>"), 10, "timer list")
+        Assert.DoesNotContain("Refused", Received(form))
         CType(Ctl(form, "SecurityEnabled"), CheckBox).Checked = False
         Click(form, "SetEZBridgeTime")
         WaitFor(Function() Received(form).Contains("<Command>SetClock</Command><Status>Refused"), 10, "refusal")
+        Click(form, "SetSecurity")
+        WaitFor(Function() Received(form).Contains("<Command>SetPasswd</Command><Status>OK"), 10, "security off")
+        Click(form, "SetEZBridgeTime")
+        WaitFor(Function() Received(form).Contains("<Command>SetClock</Command><Status>OK"), 10, "clock set")
         form.Close()
-        Bridge.Execute("SetPasswd<State>OFF</State><secpasswd>abc</secpasswd>", Nothing)
         form = Start()
         Click(form, "NTPServer")
         Assert.Contains("Connect to EZBridge First", Messages)

@@ -32,6 +32,13 @@ Public Class EZIOTests
             Assert.NotNull(CType(Ctl(form, "EZIOPic1"), PictureBox).Image)
             Assert.Equal(combo.Text, IO.File.ReadAllText("EZIOModel"))
         Next
+        ' The 8SA after the 4O, and after the 6I, has every group the other model switched off.
+        combo.SelectedIndex = 2
+        Assert.True({"Analog0", "Analog1", "InputDebounce"}.All(Function(n) Ctl(form, n).Enabled))
+        combo.SelectedIndex = 3
+        Assert.False(Ctl(form, "EZIODiag").Enabled)
+        combo.SelectedIndex = 2
+        Assert.True(Ctl(form, "EZIODiag").Enabled And Ctl(form, "OutputTimers").Enabled)
         form.Close()
     End Sub
 

@@ -67,7 +67,7 @@ Public Class RFTests
     End Sub
 
     ' J36, J37: units 1, 9 and 16 of house B's filter written; house A then B read back; the last
-    ' unit activated shown; the factory restore asks first.
+    ' unit activated shown; the factory restore asks first and ends ready.
     <Fact>
     Public Sub EZX10RFFilterLastUnitAndRestore()
         Dim form = Connect(StartOnBridge(), "EZX10RFID", "EZX10RFMsg", "44.55.66")
@@ -98,11 +98,12 @@ Public Class RFTests
         Answer = DialogResult.Yes
         Click(form, "EZX10RF_RestoreFactoryConfiguration")
         WaitFor(Function() Ctl(form, "ReceivedInsteonTraffic").Text.Contains("cmd1:4F"), 5, "restore answered")
+        WaitReady(form)
         form.Close()
     End Sub
 
     ' J38 over the PLC: an RF code record with the 12-bit code 564 (low byte, then the high nibble)
-    ' written and read back; the last RF code shown; the reset asks first.
+    ' written and read back; the last RF code shown; the reset asks first and ends ready.
     <Fact>
     Public Sub EZSnsRFRecordThroughPLC()
         Dim form = Connect(StartOnPLC(), "EZSnsRFID", "Label_EZSnsRFConnect", "55.66.77")
@@ -131,11 +132,13 @@ Public Class RFTests
         Assert.Equal("3A5", Ctl(form, "Label_LastRFCode").Text)
         Click(form, "EZSnsRF_ResetFactoryConfiguration")
         Assert.Contains("This will reset the EZSnsRF factory configuration.  Continue?", Messages)
+        WaitReady(form)
         form.Close()
     End Sub
 
     ' J39: an IR record (NEC, toggle, address, command) and the house code round trips; the type and
-    ' flag bits share the control byte, the house code is the high nibble at address 4.
+    ' flag bits share the control byte, the house code is the high nibble at address 4. The reset
+    ' ends ready.
     <Fact>
     Public Sub EZUIRTRecordAndHouseCode()
         Dim form = Connect(StartOnBridge(), "EZUIRTID", "EZUIRT_Label", "66.77.88")
@@ -174,6 +177,8 @@ Public Class RFTests
         Click(form, "IRCodeRefresh")
         WaitReady(form)
         Assert.Equal("0x12 0x34 NEC", Ctl(form, "IRAddressLabel").Text & " " & Ctl(form, "IRCmdLabel").Text & " " & Ctl(form, "IRTypeLabel").Text)
+        Click(form, "EZUIRTReset")
+        WaitReady(form)
         form.Close()
     End Sub
 End Class

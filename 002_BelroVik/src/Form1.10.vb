@@ -433,6 +433,11 @@ Partial Public Class Form1
             OneW.Enabled = True
             GetInputAlarm.Enabled = True
             SetInputAlarm.Enabled = True
+            EZIODiag.Enabled = True
+            OutputTimers.Enabled = True
+            Analog0.Enabled = True
+            Analog1.Enabled = True
+            InputDebounce.Enabled = True
         End If
     End Sub
 

@@ -225,6 +225,7 @@ Partial Public Class Form1
 
         ' set for XML file   SHU-103-110
         GetLinksState.XMLLinksList = 1
+        DisableAllStateMachines()
         GetLinksState.getlinksactive = True
 
         openSyncFileDialog1.InitialDirectory = "c:\"

@@ -13,7 +13,7 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' Handles a reply from the X10 RF receiver. cmd1 gives the reply kind (40, 43 or 41) and cmd2
+    ''' Handles a reply from the X10 RF receiver. cmd1 gives the reply kind (40, 43, 41 or 4F) and cmd2
     ''' carries the byte; fromID, flags and extendedData are not read here. Each reply sends the
     ''' next request, so an operation runs as a chain driven by the EZX10RFState flags and the
     ''' CommStatus addresses. It ends with DisableAllStateMachines, ResetX10RFState and a "ready"
@@ -274,6 +274,15 @@ Partial Public Class Form1
                     End If
                 End If
 
+            ' A 4F reply acknowledges the factory reset.
+            Case &H4F
+
+                If (EZX10RFState.FactoryReset = 1) Then
+                    ResetX10RFState()
+                    DisableAllStateMachines()
+                    SetText(StatusStrip1, ToolStrip_MessageBar, "ready")
+                End If
+
         End Select
 
     End Sub
@@ -451,6 +460,15 @@ Partial Public Class Form1
                         DisableAllStateMachines()
                         SetText(StatusStrip1, ToolStrip_MessageBar, "ready")
                     End If
+                End If
+
+            ' A 4F reply acknowledges the factory reset.
+            Case &H4F
+
+                If (EZSnsRFState.FactoryReset = 1) Then
+                    ResetSnsRFState()
+                    DisableAllStateMachines()
+                    SetText(StatusStrip1, ToolStrip_MessageBar, "ready")
                 End If
 
         End Select
@@ -687,6 +705,15 @@ Partial Public Class Form1
                     ' A 41 reply with neither write flag set also ends whatever operation was
                     ' active.
                     UpdateProgress(0)
+                    ResetEZUIRTState()
+                    DisableAllStateMachines()
+                    SetText(StatusStrip1, ToolStrip_MessageBar, "ready")
+                End If
+
+            ' A 4F reply acknowledges the factory reset.
+            Case &H4F
+
+                If (EZUIRTState.FactoryReset = 1) Then
                     ResetEZUIRTState()
                     DisableAllStateMachines()
                     SetText(StatusStrip1, ToolStrip_MessageBar, "ready")

@@ -97,7 +97,9 @@ Public Class EZBridgeStandIn
     ''' </summary>
     Public Function Execute(ByVal body As String, ByVal write As Action(Of String)) As String
         Dim name As String = Regex.Match(body, "^\s*(\w+)").Groups(1).Value
-        If password IsNot Nothing AndAlso Value(body, "secpasswd") <> password Then
+        ' Once set, the password is asked of the four settings commands in <secpasswd> and of SetPasswd in <Password>.
+        Dim asked As String = If(name = "SetPasswd", "Password", If({"SetLatLong", "SetTimeZone", "SetClock", "SetNTPServer"}.Contains(name), "secpasswd", Nothing))
+        If password IsNot Nothing AndAlso asked IsNot Nothing AndAlso Value(body, asked) <> password Then
             Return Response(name, "<Status>Refused: password required</Status>")
         End If
         SyncLock timers
@@ -114,7 +116,7 @@ Public Class EZBridgeStandIn
                 Case "AddTimer", "AddMacro"
                     Dim list = If(name = "AddTimer", timers, macros)
                     list(nextRecord) = If(name = "AddTimer", "<D>" & Value(body, "days") & "</D><T>" & Value(body, "time") & "</T><M>" & Value(body, "moduleid") & "</M><C>" & Value(body, "cmd") & "</C>",
-                        Regex.Replace(body.Substring(name.Length), "<secpasswd>.*?</secpasswd>", "").Trim())
+                        body.Substring(name.Length).Trim())
                     nextRecord += 1
                     Return Response(name, "<Status>OK</Status><Record>" & (nextRecord - 1) & "</Record>")
                 Case "LstTimers", "LstMacros"
