@@ -113,6 +113,15 @@ Public Class EZBridgeTests
         Ctl(form, "PLCAddress").Text = "Nowhere 5"
         Click(form, "PLCLookupAddress")
         Assert.Equal("", Ctl(form, "SetPLCLatitude").Text)
+        ' With the service unreachable, each lookup says that it failed.
+        My.MySettings.Default("GeocodeURL") = "http://127.0.0.1:1/geocode?location="
+        Try
+            Click(form, "Lookup")
+            Click(form, "PLCLookupAddress")
+        Finally
+            My.MySettings.Default("GeocodeURL") = "http://127.0.0.1:" & GeocoderPort & "/geocode?location="
+        End Try
+        Assert.Equal(2, Messages.Where(Function(m) m = "Failed to Obtain Latitude / Longitude Information").Count())
         form.Close()
     End Sub
 
@@ -158,6 +167,12 @@ Public Class EZBridgeFileTests
         WaitFor(Function() Messages.Any(Function(m) m.StartsWith("Update complete")), 15, "upload")
         Assert.Equal(1500, Bridge.ImageBytes)
         Assert.Equal("Connect", Ctl(form, "Button_ConnecttoCommDevice").Text)
+        ' A file smaller than one block is uploaded as well.
+        IO.File.WriteAllBytes("small.bin", New Byte(199) {})
+        FileToPick = IO.Path.GetFullPath("small.bin")
+        Click(form, "UpgradeModule")
+        WaitFor(Function() Messages.Where(Function(m) m.StartsWith("Update complete")).Count() = 2, 15, "second upload")
+        Assert.Equal(200, Bridge.ImageBytes)
         form.Close()
     End Sub
 
@@ -213,6 +228,10 @@ Public Class ReceiveMsgTests
         send(ack.Replace("0X2B", "0XA0").Replace("0X28", "0X2B"))
         WaitFor(Function() Messages.Any(Function(m) m.StartsWith("Error Sending Message")), 10, "NAK message")
         Assert.Equal("ready", Status(form))
+        ' When the bridge closes the connection, the receiving thread ends.
+        stream.Close()
+        Dim receiver = CType(GetType(BelroVik.Form1).GetField("Thread1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), Threading.Thread)
+        WaitFor(Function() Not receiver.IsAlive, 5, "receiver to end")
         form.Close()
         peer.Stop()
     End Sub

@@ -52,6 +52,13 @@ Public Class EZIOTests
         Click(form, "OutPort")
         WaitFor(Function() Ctl(form, "Activate02").Text = "On", 10, "A5 written")
         Assert.Equal("Off On Off On On Off On Off", String.Join(" ", Enumerable.Range(1, 8).Select(Function(i) CStr(Ctl(form, "Activate0" & i).Text))))
+        ' Text that is not one hex byte is refused and nothing is sent.
+        For Each typed In {"zz", "1FF"}
+            Messages.Clear()
+            Ctl(form, "OutportValue").Text = typed
+            Click(form, "OutPort")
+            Assert.Equal({"Please Input Value to Put on Output Port"}, Messages)
+        Next
         Click(form, "AllOff")
         WaitFor(Function() Ctl(form, "Activate01").Text = "On", 10, "all off")
         Click(form, "RefreshInputs")
@@ -126,6 +133,21 @@ Public Class EZIOTests
         Click(form, "GetInputAlarm")
         WaitReady(form)
         Assert.Equal(1023, CInt(Num(form, "LHInputAlarm").Value))
+        ' The 6I lists only the analog inputs too: Analog 1 takes 10-bit limits at 18 to 21.
+        CType(Ctl(form, "ComboBox3"), ComboBox).SelectedIndex = 3
+        alarm.SelectedIndex = 0
+        Num(form, "LHInputAlarm").Value = 600
+        Num(form, "HLInputAlarm").Value = 900
+        Click(form, "SetInputAlarm")
+        WaitReady(form)
+        alarm.SelectedIndex = 1
+        Click(form, "GetInputAlarm")
+        WaitReady(form)
+        Assert.Equal({1023, 513}, {CInt(Num(form, "LHInputAlarm").Value), CInt(Num(form, "HLInputAlarm").Value)})
+        alarm.SelectedIndex = 0
+        Click(form, "GetInputAlarm")
+        WaitReady(form)
+        Assert.Equal({600, 900}, {CInt(Num(form, "LHInputAlarm").Value), CInt(Num(form, "HLInputAlarm").Value)})
         form.Close()
     End Sub
 

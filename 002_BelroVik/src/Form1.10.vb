@@ -57,12 +57,11 @@ Partial Public Class Form1
         DisableAllStateMachines()
         'Output Port
         EZIOState.EZIOActive = True
-        ' This string comparison is true for any non-empty text, spaces included.
-        If OutportValue.Text > "" Then
-            ' The text is read as hexadecimal: "A5" gives 165 and "FFFF" gives -1, since base 16
-            ' is read as two's complement. Non-hex text throws FormatException and more than four
-            ' hex digits throws OverflowException; neither is caught here.
-            EZIOState.EZIOOutputPort = Convert.ToInt16(OutportValue.Text, 16)
+        Dim portValue As Byte
+        ' The text is read as one hexadecimal byte: "A5" gives 165. Empty or non-hex text, or a
+        ' value above FF, is not sent.
+        If Byte.TryParse(OutportValue.Text, Globalization.NumberStyles.HexNumber, Nothing, portValue) Then
+            EZIOState.EZIOOutputPort = portValue
             SendINSTEONWrapper(field_EZIOModuleID1.Text, 72, EZIOState.EZIOOutputPort, "", 3)
         Else
             MsgBox("Please Input Value to Put on Output Port")
@@ -120,9 +119,9 @@ Partial Public Class Form1
         End If
     End Sub
     Private Sub InputAlarm_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InputAlarm.SelectedIndexChanged
-        ' The 2x4 list holds only analog entries, so it always gets analog limits; on other models
-        ' index 0 gets the 1-Wire limits.
-        If EZIOState.SelectedDevice = EZIODevices.EZIO2X4 Then
+        ' The 2x4 and 6I lists hold only analog entries, so they always get analog limits; on other
+        ' models index 0 gets the 1-Wire limits.
+        If EZIOState.SelectedDevice = EZIODevices.EZIO2X4 Or EZIOState.SelectedDevice = EZIODevices.EZIO6I Then
             AnalogLimits()
         Else
             If InputAlarm.SelectedIndex = 0 Then
@@ -446,10 +445,10 @@ Partial Public Class Form1
         'Based on that we decide which command to send to EZIO (Like Setting 1-Wire, Temp, Analog 1/Analog 2 Alarms)
         'Based on the 2x4 or 8TSA board we also modify the value to set the correct alarm selection. (For example if 8TSA, 1-Wire will be 3rd value vs 1st);
         Dim AlarmSelection = InputAlarm.SelectedIndex
-        ' The 2x4 list has no 1-Wire entry, so its index is shifted up one to reach the shared
-        ' cases below: "Analog 1" at index 0 becomes case 1, address 18. Every other model's index
-        ' is used as is, so there index 0 always goes to the 1-Wire case.
-        If EZIOState.SelectedDevice = EZIODevices.EZIO2X4 Then AlarmSelection += 1
+        ' The 2x4 and 6I lists have no 1-Wire entry, so their index is shifted up one to reach the
+        ' shared cases below: "Analog 1" at index 0 becomes case 1, address 18. Every other model's
+        ' index is used as is, so there index 0 always goes to the 1-Wire case.
+        If EZIOState.SelectedDevice = EZIODevices.EZIO2X4 Or EZIOState.SelectedDevice = EZIODevices.EZIO6I Then AlarmSelection += 1
         DisableAllStateMachines()
         EZIOState.EZIOActive = True
         Select Case AlarmSelection
@@ -540,9 +539,9 @@ Partial Public Class Form1
         'Based on that we decide which command to send to EZIO (Like Setting 1-Wire, Temp, Analog 1/Analog 2 Alarms)
         'Based on the 2x4 or 8TSA board we also modify the value to set the correct alarm selection. (For example if 8TSA, 1-Wire will be 3rd value vs 1st);
         Dim AlarmSelection = InputAlarm.SelectedIndex
-        ' Same shift as in SetInputAlarm_Click: on the 2x4, index 0 ("Analog 1") becomes case 1
-        ' and index 1 becomes case 2.
-        If EZIOState.SelectedDevice = EZIODevices.EZIO2X4 Then AlarmSelection += 1
+        ' Same shift as in SetInputAlarm_Click: on the 2x4 and 6I, index 0 ("Analog 1") becomes
+        ' case 1 and index 1 becomes case 2.
+        If EZIOState.SelectedDevice = EZIODevices.EZIO2X4 Or EZIOState.SelectedDevice = EZIODevices.EZIO6I Then AlarmSelection += 1
         DisableAllStateMachines()
         EZIOState.EZIOActive = True
         Select Case AlarmSelection

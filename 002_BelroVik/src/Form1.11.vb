@@ -517,13 +517,13 @@ Partial Public Class Form1
         Dim client As WebClient
 
         client = New WebClient()
-        ' The address is escaped so that spaces and ampersands cannot split the query string.
-        MyStream = client.OpenRead(My.Settings.GeocodeURL & Uri.EscapeDataString(PLCAddress.Text))
-        MyReader = New XmlTextReader(MyStream)
-        ' With no resolver, the reader does not fetch DTDs or external entities named in the
-        ' reply.
-        MyReader.XmlResolver = Nothing
         Try
+            ' The address is escaped so that spaces and ampersands cannot split the query string.
+            MyStream = client.OpenRead(My.Settings.GeocodeURL & Uri.EscapeDataString(PLCAddress.Text))
+            MyReader = New XmlTextReader(MyStream)
+            ' With no resolver, the reader does not fetch DTDs or external entities named in the
+            ' reply.
+            MyReader.XmlResolver = Nothing
             While MyReader.Read()
                 ' If the reply has several results, the last Latitude and Longitude read are the
                 ' ones kept.
@@ -534,9 +534,11 @@ Partial Public Class Form1
                     SetPLCLongitude.Text = MyReader.ReadInnerXml()
                 End If
             End While
-            client.Dispose()
         Catch
             MsgBox("Failed to Obtain Latitude / Longitude Information", MsgBoxStyle.Critical)
+        Finally
+            If MyStream IsNot Nothing Then MyStream.Close()
+            client.Dispose()
         End Try
     End Sub
 

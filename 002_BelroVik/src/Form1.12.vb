@@ -272,10 +272,11 @@ Partial Public Class Form1
                             LineCount += 1
                             UpdateSyncListBox("     " & Linkline)
                         End If
-                    Loop Until myStream Is Nothing
+                    Loop Until sr.EndOfStream
                     sr.Close()
                 End If
             Catch ex As Exception
+                MessageBox.Show("Cannot read file. Original error: " & ex.Message)
             Finally
                 ' Check this again, since we need to make sure we didn't throw an exception on open.
                 If (myStream IsNot Nothing) Then
@@ -340,6 +341,7 @@ Partial Public Class Form1
         Dim MsbNum As String
 
         Dim myStream As Stream = Nothing
+        Dim sr As StreamWriter = Nothing
 
         LineCounter = 0
 
@@ -392,7 +394,7 @@ Partial Public Class Form1
                 Try
                     myStream = saveFileDialog1.OpenFile()
                     If (myStream IsNot Nothing) Then
-                        Dim sr As New StreamWriter(myStream)
+                        sr = New StreamWriter(myStream)
 
                         ' check for if first link is record 1
                         LineOfText = ""
@@ -473,6 +475,8 @@ Partial Public Class Form1
                     ' A short line also ends up here, because Substring past the end throws.
                     MessageBox.Show("Cannot write to file. Original error: " & Ex.Message)
                 Finally
+                    ' Lines written before an error are flushed to the file.
+                    If sr IsNot Nothing Then sr.Close()
                     ' Check this again, since we need to make sure we didn't throw an exception on open.
                     If (myStream IsNot Nothing) Then
                         Using wrt As StreamWriter = New StreamWriter("XMLwritePATH")

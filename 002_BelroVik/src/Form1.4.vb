@@ -708,6 +708,7 @@ Partial Public Class Form1
                             EZIOState.WriteAlarm = 0
                             SetText(StatusStrip1, ToolStrip_MessageBar, "ready")
                             UpdateProgress(0)
+                            CommStatus.LastPeekAddress = 0
                         Case 18
                             CommStatus.LastPeekAddress = 19
                             SendINSTEONWrapper(field_EZIOModuleID1.Text, 43, 19, "", 3)

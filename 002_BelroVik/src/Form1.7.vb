@@ -56,13 +56,14 @@ Partial Public Class Form1
 
         While True
             ' When the stream cannot be read, the loop waits 500 ms and tests again. The outer
-            ' loop has no exit.
+            ' loop ends when the bridge closes the connection.
             If EZBridgeConnection.stream.CanRead = True Then
                 ' Any exception while parsing or inside an invoked callback is swallowed. The rest
                 ' of the current chunk is dropped, receivestring keeps what it held, and the next
                 ' read starts.
                 Try
                     NumberOfBytesReceived = EZBridgeConnection.stream.Read(receivedatabuf, 0, receivedatabuf.Length)
+                    If NumberOfBytesReceived = 0 Then Exit While
                     ' ASCII decoding turns any byte above 0x7F into "?".
                     verysrc = System.Text.Encoding.ASCII.GetString(receivedatabuf, 0, NumberOfBytesReceived)
                     ReceiveDataCallBack(verysrc)
@@ -182,10 +183,9 @@ Partial Public Class Form1
                             receivestring = ""
                         End If
                         ' InStr is 1-based and "</Response>" is 11 characters, so removing InStr +
-                        ' 11 characters drops the tag and also the one character after it. For
-                        ' example, a tag starting at position 40 ends at 50, and 51 characters are
-                        ' removed.
-                        verysrc = verysrc.Remove(0, InStr(verysrc, "</Response>", CompareMethod.Text) + 11)
+                        ' 10 characters drops everything up to the end of the tag. For example, a
+                        ' tag starting at position 40 ends at 50, and 50 characters are removed.
+                        verysrc = verysrc.Remove(0, InStr(verysrc, "</Response>", CompareMethod.Text) + 10)
                         ' The accumulator is emptied after every complete response of any kind. A
                         ' list is therefore parsed only from the chunks gathered since the
                         ' previous response ended.

@@ -514,12 +514,12 @@ Partial Public Class Form1
     Private Sub Lookup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lookup.Click
 
         Dim client As WebClient = New WebClient()
-        Dim stream As System.IO.Stream = client.OpenRead(My.Settings.GeocodeURL & Uri.EscapeDataString(Address.Text))
-        Dim textReader As XmlTextReader = New XmlTextReader(stream)
-        textReader.DtdProcessing = DtdProcessing.Ignore
-        textReader.XmlResolver = Nothing
+        Dim stream As System.IO.Stream = Nothing
         Try
-
+            stream = client.OpenRead(My.Settings.GeocodeURL & Uri.EscapeDataString(Address.Text))
+            Dim textReader As XmlTextReader = New XmlTextReader(stream)
+            textReader.DtdProcessing = DtdProcessing.Ignore
+            textReader.XmlResolver = Nothing
 
             ' Read the Xml and extract longitude and lattitude coordinates
             Do While (textReader.Read())
@@ -530,9 +530,11 @@ Partial Public Class Form1
                     Longitude.Text = textReader.ReadInnerXml()
                 End If
             Loop
-            client.Dispose()
         Catch
             MsgBox("Failed to Obtain Latitude / Longitude Information", MsgBoxStyle.Critical)
+        Finally
+            If stream IsNot Nothing Then stream.Close()
+            client.Dispose()
         End Try
     End Sub
 

@@ -67,7 +67,7 @@ Partial Public Class Form1
                 BinaryReader = System.IO.File.Open(file.FileName, IO.FileMode.Open)
                 Dim Buffer(512) As Byte
                 Dim FileLength As Integer
-                Dim Size As Object = Math.Round(BinaryReader.Length / 512)
+                Dim Size As Object = Math.Ceiling(BinaryReader.Length / Buffer.Length)
                 Dim count As Object = 0
                 While True
                     FileLength = BinaryReader.Read(Buffer, 0, Buffer.Length)
@@ -205,12 +205,12 @@ Partial Public Class Form1
             deviceNumber = deviceNumber.Remove(deviceNumber.IndexOf(" --"), deviceNumber.Length - deviceNumber.IndexOf(" --"))
             deviceNumber = deviceNumber.Trim(" "c)
             SetText(StatusStrip1, ToolStrip_MessageBar, "Deleting link record " & deviceNumber)
-            GetLinksState.CurrLinkNumber = CInt(Convert.ToInt32(deviceNumber, 16))
+            GetLinksState.CurrLinkNumber = CInt(Convert.ToInt32(deviceNumber, 10))
             LinkData(0) = 0
             GetLinksState.DelLinks = 1
             CommStatus.ProgressStep = (100 / 2)
             CommStatus.TotalProgress = 0
-            GetLinksState.CurrLinkNumber = Convert.ToInt16(RecordNumberBox.Value)
+            RecordNumberBox.Value = GetLinksState.CurrLinkNumber
             Set_MSB_LSB()
             CommStatus.LastPeekAddress = GetLinksState.LSB
             SendINSTEONWrapper(modulelinkid.Text, &H28, GetLinksState.MSB, "", 3)
@@ -276,7 +276,8 @@ Partial Public Class Form1
             Dim d As New SetUpdateLinkListBox(AddressOf UpdateLinkListBox)
             Me.Invoke(d, New Object() {localLinkData})
         Else
-            Dim linksListIndex As Int16 = LinksList.Items.Count
+            ' A listing adds a line; otherwise the line of the current record is replaced.
+            Dim linksListIndex As Int16 = If(GetLinksState.GetLinks > 0, LinksList.Items.Count, GetLinksState.CurrLinkNumber - 1)
             Dim theLinkListString As String = "Link Record " & GetLinksState.CurrLinkNumber.ToString & " -- "
             If LinkData(0) = 0 Then
                 LinksList.Items.RemoveAt(GetLinksState.CurrLinkNumber - 1)
