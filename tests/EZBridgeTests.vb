@@ -114,12 +114,13 @@ Public Class EZBridgeTests
         Click(form, "PLCLookupAddress")
         Assert.Equal("", Ctl(form, "SetPLCLatitude").Text)
         ' With the service unreachable, each lookup says that it failed.
+        Dim serviceURL = My.MySettings.Default("GeocodeURL")
         My.MySettings.Default("GeocodeURL") = "http://127.0.0.1:1/geocode?location="
         Try
             Click(form, "Lookup")
             Click(form, "PLCLookupAddress")
         Finally
-            My.MySettings.Default("GeocodeURL") = "http://127.0.0.1:" & GeocoderPort & "/geocode?location="
+            My.MySettings.Default("GeocodeURL") = serviceURL
         End Try
         Assert.Equal(2, Messages.Where(Function(m) m = "Failed to Obtain Latitude / Longitude Information").Count())
         form.Close()
