@@ -50,8 +50,8 @@ Partial Public Class Form1
 #Region "EZBridgeIP"
     Private Sub ReceiveMsg()
         Dim NumberOfBytesReceived As Integer
-        Dim verysrc As String
-        Dim PLCTime As String
+        Dim receivedChunk As String
+        Dim revision As String
         Dim receivestring As String = ""
 
         While True
@@ -65,34 +65,34 @@ Partial Public Class Form1
                     NumberOfBytesReceived = EZBridgeConnection.stream.Read(receivedatabuf, 0, receivedatabuf.Length)
                     If NumberOfBytesReceived = 0 Then Exit While
                     ' ASCII decoding turns any byte above 0x7F into "?".
-                    verysrc = System.Text.Encoding.ASCII.GetString(receivedatabuf, 0, NumberOfBytesReceived)
-                    ReceiveDataCallBack(verysrc)
+                    receivedChunk = System.Text.Encoding.ASCII.GetString(receivedatabuf, 0, NumberOfBytesReceived)
+                    ReceiveDataCallBack(receivedChunk)
 
                     If CheckBox_Logging.Checked = True Then
                         Using w As StreamWriter = File.AppendText("log.txt")
-                            Log(verysrc, w)
+                            Log(receivedChunk, w)
                         End Using
                     End If
 
                     ' Timer and macro lists can span several reads, so each chunk is appended
                     ' here. GetRevision and InsStdMsg are parsed only from the current chunk in
-                    ' verysrc.
-                    receivestring = receivestring & verysrc
+                    ' receivedChunk.
+                    receivestring = receivestring & receivedChunk
 
-                    ' Each pass handles one response and then cuts it from verysrc. The loop ends
+                    ' Each pass handles one response and then cuts it from receivedChunk. The loop ends
                     ' when no closing tag is left in the chunk.
-                    While InStr(VerySrc, "</Response>", CompareMethod.Text) > 0
+                    While InStr(receivedChunk, "</Response>", CompareMethod.Text) > 0
                         ' ">Revision" is 9 characters, so the offset of 10 also skips the
                         ' character that follows it. The revision text ends before
                         ' "</Parameter1>".
-                        If (InStr(VerySrc, "GetRevision", CompareMethod.Text) > 0) Then
-                            PLCTime = Microsoft.VisualBasic.Left(VerySrc, InStr(verysrc, "</Parameter1>") - 1)
+                        If (InStr(receivedChunk, "GetRevision", CompareMethod.Text) > 0) Then
+                            revision = Microsoft.VisualBasic.Left(receivedChunk, InStr(receivedChunk, "</Parameter1>") - 1)
                             Dim revstartposition As Int16
-                            revstartposition = PLCTime.IndexOf(">Revision")
-                            PLCTime = PLCTime.Substring(revstartposition + 10)
-                            SetConnectionStatus("Connected to EZBridge Rev. " & PLCTime)
-                        ElseIf InStr(VerySrc, "InsStdMsg", CompareMethod.Text) > 0 Then
-                            verysrc = verysrc.Remove(0, verysrc.IndexOf("InsStdMsg"))
+                            revstartposition = revision.IndexOf(">Revision")
+                            revision = revision.Substring(revstartposition + 10)
+                            SetConnectionStatus("Connected to EZBridge Rev. " & revision)
+                        ElseIf InStr(receivedChunk, "InsStdMsg", CompareMethod.Text) > 0 Then
+                            receivedChunk = receivedChunk.Remove(0, receivedChunk.IndexOf("InsStdMsg"))
                             Dim InsteonFrom As String = ""
                             Dim InsteonFrom1 As String
                             Dim InsteonFrom2 As String
@@ -105,7 +105,7 @@ Partial Public Class Form1
                             ' "ter3>" is the 5-character end of the Parameter3 opening tag, and
                             ' the value runs to the next "</Par". Parameters 3 to 5 give the three
                             ' parts of the sender ID.
-                            modifiedstring = verysrc.Remove(0, verysrc.IndexOf("ter3>") + 5)
+                            modifiedstring = receivedChunk.Remove(0, receivedChunk.IndexOf("ter3>") + 5)
                             InsteonFrom1 = modifiedstring.Remove(modifiedstring.IndexOf("</Par"), modifiedstring.Length - modifiedstring.IndexOf("</Par"))
                             ' Each ID byte is normalised to two hex digits: a single digit is
                             ' zero-padded, an upper-case X is stripped, and a third character is
@@ -119,7 +119,7 @@ Partial Public Class Form1
                                 InsteonFrom1 = InsteonFrom1.Remove(0, 1)
                             End If
 
-                            modifiedstring = verysrc.Remove(0, verysrc.IndexOf("ter4>") + 5)
+                            modifiedstring = receivedChunk.Remove(0, receivedChunk.IndexOf("ter4>") + 5)
                             InsteonFrom2 = modifiedstring.Remove(modifiedstring.IndexOf("</Par"), modifiedstring.Length - modifiedstring.IndexOf("</Par"))
                             If InsteonFrom2.Length = 1 Then
                                 InsteonFrom2 = InsteonFrom2.Insert(0, "0")
@@ -129,7 +129,7 @@ Partial Public Class Form1
                                 InsteonFrom2 = InsteonFrom2.Remove(0, 1)
                             End If
 
-                            modifiedstring = verysrc.Remove(0, verysrc.IndexOf("ter5>") + 5)
+                            modifiedstring = receivedChunk.Remove(0, receivedChunk.IndexOf("ter5>") + 5)
                             InsteonFrom3 = modifiedstring.Remove(modifiedstring.IndexOf("</Par"), modifiedstring.Length - modifiedstring.IndexOf("</Par"))
                             If InsteonFrom3.Length = 1 Then
                                 InsteonFrom3 = InsteonFrom3.Insert(0, "0")
@@ -142,19 +142,17 @@ Partial Public Class Form1
                             ' This dotted "AA.BB.CC" form is what ProcessInsteon compares with
                             ' CommStatus.CurrentModuleID.
                             InsteonFrom = InsteonFrom1 & "." & InsteonFrom2 & "." & InsteonFrom3
-                            Dim hexstring As Object
-                            hexstring = GetLinksState.GetLinks
                             ' These offsets are longer than the tags they skip. "ter9>" is 5
                             ' characters but 6 are skipped. "ter10>" is 6 but 7 are skipped, and
                             ' "ter11>" is 6 but 8 are skipped. So one, one and two leading
                             ' characters of those values are dropped before X is stripped.
-                            Flags = verysrc.Remove(0, verysrc.IndexOf("ter9>") + 6)
+                            Flags = receivedChunk.Remove(0, receivedChunk.IndexOf("ter9>") + 6)
                             Flags = Flags.Remove(Flags.IndexOf("</Par"), Flags.Length - Flags.IndexOf("</Par"))
                             Flags = Flags.Replace("X", "")
-                            cmd1 = verysrc.Remove(0, verysrc.IndexOf("ter10>") + 7)
+                            cmd1 = receivedChunk.Remove(0, receivedChunk.IndexOf("ter10>") + 7)
                             cmd1 = cmd1.Remove(cmd1.IndexOf("</Par"), cmd1.Length - cmd1.IndexOf("</Par"))
                             cmd1 = cmd1.Replace("X", "")
-                            cmd2 = verysrc.Remove(0, verysrc.IndexOf("ter11>") + 8)
+                            cmd2 = receivedChunk.Remove(0, receivedChunk.IndexOf("ter11>") + 8)
                             cmd2 = cmd2.Remove(cmd2.IndexOf("</Par"), cmd2.Length - cmd2.IndexOf("</Par"))
                             cmd2 = cmd2.Replace("X", "")
                             ' Convert.ToInt16 with base 16 throws on an empty or non-hex value,
@@ -185,7 +183,7 @@ Partial Public Class Form1
                         ' InStr is 1-based and "</Response>" is 11 characters, so removing InStr +
                         ' 10 characters drops everything up to the end of the tag. For example, a
                         ' tag starting at position 40 ends at 50, and 50 characters are removed.
-                        verysrc = verysrc.Remove(0, InStr(verysrc, "</Response>", CompareMethod.Text) + 10)
+                        receivedChunk = receivedChunk.Remove(0, InStr(receivedChunk, "</Response>", CompareMethod.Text) + 10)
                         ' The accumulator is emptied after every complete response of any kind. A
                         ' list is therefore parsed only from the chunks gathered since the
                         ' previous response ended.
@@ -280,7 +278,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub EZBridgeUISatus(ByVal ezbridge_uistatus As Boolean)
+    Private Sub EZBridgeUIStatus(ByVal ezbridge_uistatus As Boolean)
         Button_FindEZBridge.Enabled = ezbridge_uistatus
     End Sub
 
@@ -379,13 +377,13 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Runs on the UI thread. DoEvents lets a StopXML click set stopxmlflag, which is checked only
+    ''' Runs on the UI thread. DoEvents lets a StopXML click set StopXMLFlag, which is checked only
     ''' after a send, so at least one send always happens. The text goes out as one write, without
     ''' the splitting used by Button_SendXML.
     ''' </summary>
     Private Sub RepeatXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RepeatXML.Click
         If EZBridgeConnection.ClientConnection = True Then
-            stopxmlflag = False
+            StopXMLFlag = False
             While 1 = 1
                 Dim writeBuffer As Byte() = Encoding.ASCII.GetBytes(senddata.Text)
                 EZBridgeConnection.stream.Write(writeBuffer, 0, writeBuffer.Length)
@@ -395,7 +393,7 @@ Partial Public Class Form1
                     End Using
                 End If
                 Application.DoEvents()
-                If stopxmlflag Then Exit While
+                If StopXMLFlag Then Exit While
                 ' The period is taken in milliseconds, and the form does not respond during the
                 ' sleep.
                 System.Threading.Thread.Sleep(Convert.ToInt32(Me.XMLRepeatPeriod.Value))
@@ -406,7 +404,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub StopXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StopXML.Click
-        stopxmlflag = True
+        StopXMLFlag = True
     End Sub
 
     Private Sub CheckBox_Logging_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_Logging.CheckedChanged
@@ -588,7 +586,6 @@ Partial Public Class Form1
             Me.PLCTimerList.Items.Clear()
             text = text.Remove(0, 10)
             While text.IndexOf("timer") <> -1
-                Dim timer As Char() = text
                 text = text.Remove(0, text.IndexOf("timer"))
                 Dim temptext As String = text.Remove(0, 5)
                 Dim templistitem As String
