@@ -630,16 +630,16 @@ Partial Public Class Form1
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         Thread.SpinWait(5)
         'Chop string
-        Dim chop As String = PLCTimerList.SelectedItem.ToString
+        Dim timerID As String = PLCTimerList.SelectedItem.ToString
         ' The list item must contain a comma with at least six characters before it, or Remove
         ' throws. The ID is the text between the sixth character and the first comma, so "Timer
         ' 3,..." sends "3".
-        chop = chop.Remove(chop.IndexOf(","), chop.Length - chop.IndexOf(","))
-        chop = chop.Remove(0, 6)
+        timerID = timerID.Remove(timerID.IndexOf(","), timerID.Length - timerID.IndexOf(","))
+        timerID = timerID.Remove(0, 6)
         'Remove entry fromm list
         PLCTimerList.Items.RemoveAt(PLCTimerList.SelectedIndex)
         'Send timer id to delete it
-        DM.SendText("deleteTimer=" & chop)
+        DM.SendText("deleteTimer=" & timerID)
         'Show default cursor
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
@@ -660,9 +660,9 @@ Partial Public Class Form1
 
     Private Sub EZBridgeAddTimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EZBridgeAddTimer.Click
         Dim cmd As String
-        Dim timedeviceidbytes() As Byte
-        Dim addx10ssync As Boolean
-        Dim timerdeviceid As String
+        Dim commandBytes() As Byte
+        Dim isX10Action As Boolean
+        Dim actionCommand As String
 
         cmd = "<?xml version=" & Chr(34) & "1.0" & Chr(34) & "?>"
         cmd += " <command>AddTimer "
@@ -723,39 +723,39 @@ Partial Public Class Form1
         'Set Timer Cmd
         cmd = cmd & "<cmd>"
 
-        timerdeviceid = ""
-        addx10ssync = False
+        actionCommand = ""
+        isX10Action = False
         ' The device type indices here include X10 at 2, unlike the PLC list. This must stay in
         ' step with EZBridgeTimerDeviceType_SelectedIndexChanged, or the action index will point
         ' into the wrong table.
         Select Case EZBridgeTimerDeviceType.SelectedIndex
             Case 0  'insteon devices
-                timerdeviceid = OnOffCmd(EZBridgeTimerDeviceAction.SelectedIndex)
+                actionCommand = OnOffCmd(EZBridgeTimerDeviceAction.SelectedIndex)
             Case 1
-                timerdeviceid = DimmerCmd(EZBridgeTimerDeviceAction.SelectedIndex)
+                actionCommand = DimmerCmd(EZBridgeTimerDeviceAction.SelectedIndex)
             Case 2
-                timerdeviceid = OnOffX10Cmd(EZBridgeTimerDeviceAction.SelectedIndex)
-                addx10ssync = True
+                actionCommand = OnOffX10Cmd(EZBridgeTimerDeviceAction.SelectedIndex)
+                isX10Action = True
             Case 3
-                timerdeviceid = EZRainCmd(EZBridgeTimerDeviceAction.SelectedIndex)
+                actionCommand = EZRainCmd(EZBridgeTimerDeviceAction.SelectedIndex)
             Case 4
-                timerdeviceid = EZIOCmd(EZBridgeTimerDeviceAction.SelectedIndex)
+                actionCommand = EZIOCmd(EZBridgeTimerDeviceAction.SelectedIndex)
         End Select
 
-        If Not addx10ssync Then
+        If Not isX10Action Then
             ' Any action string other than X10 must have at least three characters, with a
             ' separator at index 2. "AB CD" becomes "C1ABC2CD". An empty action, for example when
             ' no device type is selected, makes Remove throw.
-            timerdeviceid = timerdeviceid.Remove(2, 1)
-            timerdeviceid = timerdeviceid.Insert(2, "C2")
-            timerdeviceid = timerdeviceid.Insert(0, "C1")
+            actionCommand = actionCommand.Remove(2, 1)
+            actionCommand = actionCommand.Insert(2, "C2")
+            actionCommand = actionCommand.Insert(0, "C1")
         End If
 
 
-        cmd += timerdeviceid & "</cmd> </command>"
+        cmd += actionCommand & "</cmd> </command>"
 
-        timedeviceidbytes = System.Text.Encoding.ASCII.GetBytes(cmd)
-        EZBridgeConnection.stream.Write(timedeviceidbytes, 0, timedeviceidbytes.Length)
+        commandBytes = System.Text.Encoding.ASCII.GetBytes(cmd)
+        EZBridgeConnection.stream.Write(commandBytes, 0, commandBytes.Length)
     End Sub
 
     Private Sub EZBridgeListTimers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EZBridgeListTimers.Click
@@ -772,7 +772,7 @@ Partial Public Class Form1
 
     Private Sub EZBridgeDeleteTimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EZBridgeDeleteTimer.Click
         Dim selTimer As String
-        Dim timerdeviceidbytes() As Byte
+        Dim commandBytes() As Byte
 
         If EZBridgeTimerList.SelectedItem Is Nothing Then Return
 
@@ -789,8 +789,8 @@ Partial Public Class Form1
         cmd = cmd & "<record>" & selTimer & "</record> "
         cmd = cmd & "</command>"
 
-        timerdeviceidbytes = System.Text.Encoding.ASCII.GetBytes(cmd)
-        EZBridgeConnection.stream.Write(timerdeviceidbytes, 0, timerdeviceidbytes.Length)
+        commandBytes = System.Text.Encoding.ASCII.GetBytes(cmd)
+        EZBridgeConnection.stream.Write(commandBytes, 0, commandBytes.Length)
         ' The entry is removed only after Write returns, so if the write throws, the item stays
         ' listed.
         EZBridgeTimerList.Items.RemoveAt(EZBridgeTimerList.SelectedIndex)
