@@ -356,9 +356,9 @@ Partial Public Class Form1
                                     CommStatus.LastPeekAddress = 1
                                     UpdateProgress(12)
                                 Case 1
-                                    ' With SelectedDevice 0 only timers 0 and 1 are read, and the
+                                    ' On the 2x4 only timers 0 and 1 are read, and the
                                     ' sequence ends here.
-                                    If EZIOState.SelectedDevice = 0 Then
+                                    If EZIOState.SelectedDevice = EZIODevices.EZIO2X4 Then
                                         UpdateTimer(cmd2)
                                         UpdateProgress(0)
                                         SetText(StatusStrip1, ToolStrip_MessageBar, "ready")
@@ -662,9 +662,9 @@ Partial Public Class Form1
                             CommStatus.LastPeekAddress = 1
 
                         Case 1
-                            ' With SelectedDevice 0 only two timers are written. The sequence ends
+                            ' On the 2x4 only two timers are written. The sequence ends
                             ' after address 1, as it does after address 7 on the full path.
-                            If EZIOState.SelectedDevice = 0 Then
+                            If EZIOState.SelectedDevice = EZIODevices.EZIO2X4 Then
                                 SendINSTEONWrapper(field_EZIOModuleID1.Text, 79, 1, "", 3)
                                 CommStatus.LastPokeAddress = 1
                                 UpdateProgress(0)
