@@ -22,7 +22,7 @@ Partial Public Class Form1
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
         If ActivateZone02.Text = "Run Zone 2" Then
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H40), CByte(1), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H40, 1, "", 3)
             ActivateZone02.Text = "Stop Zone 2"
             ActivateZone01.Text = "Run Zone 1"
             ActivateZone03.Text = "Run Zone 3"
@@ -32,7 +32,7 @@ Partial Public Class Form1
             ActivateZone07.Text = "Run Zone 7"
             ActivateZone08.Text = "Run Zone 8"
         Else
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H41), CByte(1), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H41, 1, "", 3)
             ActivateZone02.Text = "Run Zone 2"
         End If
     End Sub
@@ -46,7 +46,7 @@ Partial Public Class Form1
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
         If ActivateZone03.Text = "Run Zone 3" Then
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H40), CByte(2), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H40, 2, "", 3)
             ActivateZone03.Text = "Stop Zone 3"
             ActivateZone02.Text = "Run Zone 2"
             ActivateZone01.Text = "Run Zone 1"
@@ -56,7 +56,7 @@ Partial Public Class Form1
             ActivateZone07.Text = "Run Zone 7"
             ActivateZone08.Text = "Run Zone 8"
         Else
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H41), CByte(2), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H41, 2, "", 3)
             ActivateZone03.Text = "Run Zone 3"
         End If
     End Sub
@@ -70,7 +70,7 @@ Partial Public Class Form1
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
         If ActivateZone04.Text = "Run Zone 4" Then
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H40), CByte(3), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H40, 3, "", 3)
             ActivateZone04.Text = "Stop Zone 4"
             ActivateZone02.Text = "Run Zone 2"
             ActivateZone03.Text = "Run Zone 3"
@@ -80,7 +80,7 @@ Partial Public Class Form1
             ActivateZone07.Text = "Run Zone 7"
             ActivateZone08.Text = "Run Zone 8"
         Else
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H41), CByte(3), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H41, 3, "", 3)
             ActivateZone04.Text = "Run Zone 4"
         End If
     End Sub
@@ -94,7 +94,7 @@ Partial Public Class Form1
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
         If ActivateZone05.Text = "Run Zone 5" Then
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H40), CByte(4), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H40, 4, "", 3)
             ActivateZone05.Text = "Stop Zone 5"
             ActivateZone02.Text = "Run Zone 2"
             ActivateZone03.Text = "Run Zone 3"
@@ -104,7 +104,7 @@ Partial Public Class Form1
             ActivateZone07.Text = "Run Zone 7"
             ActivateZone08.Text = "Run Zone 8"
         Else
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H41), CByte(4), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H41, 4, "", 3)
             ActivateZone05.Text = "Run Zone 5"
         End If
     End Sub
@@ -118,7 +118,7 @@ Partial Public Class Form1
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
         If ActivateZone06.Text = "Run Zone 6" Then
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H40), CByte(5), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H40, 5, "", 3)
             ActivateZone06.Text = "Stop Zone 6"
             ActivateZone02.Text = "Run Zone 2"
             ActivateZone03.Text = "Run Zone 3"
@@ -128,7 +128,7 @@ Partial Public Class Form1
             ActivateZone07.Text = "Run Zone 7"
             ActivateZone08.Text = "Run Zone 8"
         Else
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H41), CByte(5), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H41, 5, "", 3)
             ActivateZone06.Text = "Run Zone 6"
         End If
     End Sub
@@ -142,7 +142,7 @@ Partial Public Class Form1
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
         If ActivateZone07.Text = "Run Zone 7" Then
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H40), CByte(6), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H40, 6, "", 3)
             ActivateZone07.Text = "Stop Zone 7"
             ActivateZone02.Text = "Run Zone 2"
             ActivateZone03.Text = "Run Zone 3"
@@ -152,7 +152,7 @@ Partial Public Class Form1
             ActivateZone01.Text = "Run Zone 1"
             ActivateZone08.Text = "Run Zone 8"
         Else
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H41), CByte(6), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H41, 6, "", 3)
             ActivateZone07.Text = "Run Zone 7"
         End If
     End Sub
@@ -166,7 +166,7 @@ Partial Public Class Form1
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
         If ActivateZone08.Text = "Run Zone 8" Then
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H40), CByte(7), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H40, 7, "", 3)
             ActivateZone08.Text = "Stop Zone 8"
             ActivateZone02.Text = "Run Zone 2"
             ActivateZone03.Text = "Run Zone 3"
@@ -176,7 +176,7 @@ Partial Public Class Form1
             ActivateZone07.Text = "Run Zone 7"
             ActivateZone01.Text = "Run Zone 1"
         Else
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H41), CByte(7), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H41, 7, "", 3)
             ActivateZone08.Text = "Run Zone 8"
         End If
     End Sub
@@ -187,14 +187,14 @@ Partial Public Class Form1
             EZRainState.EZRainGetFirmwareState = 1
             DisableAllStateMachines()
             EZRainState.EZRainActive = True
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H28), CByte(0), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H28, 0, "", 3)
         End If
     End Sub
 
     Private Sub Field_EZRainID2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         UpdateEZRainFirmware("Not Connected")
         If Field_EZRainID1.Text.Length = 8 Then
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H28), CByte(0), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H28, 0, "", 3)
             EZRainState.EZRainGetFirmwareState = 1
             DisableAllStateMachines()
             EZRainState.EZRainActive = True
@@ -234,7 +234,7 @@ Partial Public Class Form1
         EZRainState.EZRainActive = True
         EZRainState.GetEZRainTimes = 1
         SetText(StatusStrip1, ToolStrip_MessageBar, "busy")
-        SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H28), CByte(0), "", 3)
+        SendINSTEONWrapper(Field_EZRainID1.Text, &H28, 0, "", 3)
     End Sub
 
     Private Sub Button_StoreEZRain_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_StoreEZRain.Click
@@ -272,7 +272,7 @@ Partial Public Class Form1
         EZRainState.EZRainActive = True
         EZRainState.PutEZRainTimes = 1
         SetText(StatusStrip1, ToolStrip_MessageBar, "busy")
-        SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H28), CByte(0), "", 3)
+        SendINSTEONWrapper(Field_EZRainID1.Text, &H28, 0, "", 3)
     End Sub
 
     Private Sub Combo_ZoneRunTimeSelect_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo_ZoneRunTimeSelect.SelectedIndexChanged
@@ -309,7 +309,7 @@ Partial Public Class Form1
         EZRainState.EZRainActive = True
         EZRainState.GetEZRainTimes = 1
         SetText(StatusStrip1, ToolStrip_MessageBar, "busy")
-        SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H28), CByte(0), "", 3)
+        SendINSTEONWrapper(Field_EZRainID1.Text, &H28, 0, "", 3)
     End Sub
 
     '*****************************ZONE NUMERIC UPDATES**************************************
@@ -361,38 +361,38 @@ Partial Public Class Form1
             End If
             DisableAllStateMachines()
             EZRainState.EZRainActive = True
-            SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H44), CByte(0), "", 3)
+            SendINSTEONWrapper(Field_EZRainID1.Text, &H44, 0, "", 3)
         End If
     End Sub
     Private Sub pumpcnfg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pumpcnfg.Click
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
-        SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H44), CByte(7), "", 3)
+        SendINSTEONWrapper(Field_EZRainID1.Text, &H44, 7, "", 3)
     End Sub
     Private Sub ValveCnfg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ValveCnfg.Click
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
-        SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H44), CByte(8), "", 3)
+        SendINSTEONWrapper(Field_EZRainID1.Text, &H44, 8, "", 3)
     End Sub
     Private Sub EZRainEnableMsgBroadcast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EZRainEnableMsgBroadcast.Click
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
-        SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H44), CByte(9), "", 3)
+        SendINSTEONWrapper(Field_EZRainID1.Text, &H44, 9, "", 3)
     End Sub
     Private Sub EZRainDisableMsgBroadcast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EZRainDisableMsgBroadcast.Click
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
-        SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H44), CByte(10), "", 3)
+        SendINSTEONWrapper(Field_EZRainID1.Text, &H44, 10, "", 3)
     End Sub
     Private Sub EZRainInhibitOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EZRainInhibitOn.Click
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
-        SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H44), CByte(3), "", 3)
+        SendINSTEONWrapper(Field_EZRainID1.Text, &H44, 3, "", 3)
     End Sub
     Private Sub EZRainInhibitOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EZRainInhibitOff.Click
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
-        SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H44), CByte(4), "", 3)
+        SendINSTEONWrapper(Field_EZRainID1.Text, &H44, 4, "", 3)
     End Sub
     Private Sub EZRainDiagON_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EZRainDiagON.Click
         If Field_EZRainID1.Text = vbNullString Then
@@ -401,7 +401,7 @@ Partial Public Class Form1
         End If
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
-        SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H44), CByte(254), "", 3)
+        SendINSTEONWrapper(Field_EZRainID1.Text, &H44, 254, "", 3)
     End Sub
     Private Sub EZRainDiagOFF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EZRainDiagOFF.Click
         If Field_EZRainID1.Text = vbNullString Then
@@ -410,7 +410,7 @@ Partial Public Class Form1
         End If
         DisableAllStateMachines()
         EZRainState.EZRainActive = True
-        SendINSTEONWrapper(Field_EZRainID1.Text, CByte(&H44), CByte(&HFF), "", 3)
+        SendINSTEONWrapper(Field_EZRainID1.Text, &H44, &HFF, "", 3)
     End Sub
     Delegate Sub SetUpdateEZRainColor(ByVal button As Object, ByVal color As Color)
     Private Sub UpdateEZRainColor(ByVal button As Object, ByVal color As Color)

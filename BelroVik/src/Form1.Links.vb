@@ -205,7 +205,7 @@ Partial Public Class Form1
             deviceNumber = deviceNumber.Remove(deviceNumber.IndexOf(" --"), deviceNumber.Length - deviceNumber.IndexOf(" --"))
             deviceNumber = deviceNumber.Trim(" "c)
             SetText(StatusStrip1, ToolStrip_MessageBar, "Deleting link record " & deviceNumber)
-            GetLinksState.CurrLinkNumber = CInt(Convert.ToInt32(deviceNumber, 10))
+            GetLinksState.CurrLinkNumber = Convert.ToInt32(deviceNumber, 10)
             LinkData(0) = 0
             GetLinksState.DelLinks = 1
             CommStatus.ProgressStep = (100 / 2)

@@ -71,13 +71,11 @@ Partial Public Class Form1
                     ' cleared.
                     If (CommStatus.LastPeekAddress Mod 2 = 0) Then
                         ' insteon does not store bytes into little endian order so swap bytes here before send
-                        Dim X10Byte As Int16 = GetX10Filter(0)
-                        SendINSTEONWrapper(EZX10RFID.Text, 41, X10Byte , "", 3)
+                        SendINSTEONWrapper(EZX10RFID.Text, 41, GetX10Filter(0), "", 3)
                         CommStatus.LastPokeAddress = CommStatus.LastPeekAddress
                         CommStatus.LastPeekAddress = 0
                     Else
-                        Dim X10Byte As Int16 = GetX10Filter(1)
-                        SendINSTEONWrapper(EZX10RFID.Text, 41, X10Byte , "", 3)
+                        SendINSTEONWrapper(EZX10RFID.Text, 41, GetX10Filter(1), "", 3)
                         CommStatus.LastPokeAddress = CommStatus.LastPeekAddress
                         CommStatus.LastPeekAddress = 0
                     End If
@@ -198,24 +196,24 @@ Partial Public Class Form1
 
                             Case 3      ' Group
                                 UpdateProgress(48)
-                                SendINSTEONWrapper(EZX10RFID.Text, 41, CShort(CodeGroup.Value), "", 3)
+                                SendINSTEONWrapper(EZX10RFID.Text, 41, CodeGroup.Value, "", 3)
 
                             Case 4      ' On CMD1
                                 UpdateProgress(60)
-                                SendINSTEONWrapper(EZX10RFID.Text, 41, CShort(CodeOnCmd1.Value), "", 3)
+                                SendINSTEONWrapper(EZX10RFID.Text, 41, CodeOnCmd1.Value, "", 3)
 
                             Case 5      ' On CMD2
                                 UpdateProgress(72)
-                                SendINSTEONWrapper(EZX10RFID.Text, 41, CShort(CodeOnCmd2.Value), "", 3)
+                                SendINSTEONWrapper(EZX10RFID.Text, 41, CodeOnCmd2.Value, "", 3)
 
                             Case 6      ' Off CMD1
                                 UpdateProgress(84)
-                                SendINSTEONWrapper(EZX10RFID.Text, 41, CShort(CodeOffCmd1.Value), "", 3)
+                                SendINSTEONWrapper(EZX10RFID.Text, 41, CodeOffCmd1.Value, "", 3)
 
                             Case 7      ' Off CMD2
                                 UpdateProgress(0)
 
-                                SendINSTEONWrapper(EZX10RFID.Text, 41, CShort(CodeOffCmd2.Value), "", 3)
+                                SendINSTEONWrapper(EZX10RFID.Text, 41, CodeOffCmd2.Value, "", 3)
                                 ' "ready" is shown here, before the 41 reply for this last byte
                                 ' arrives.
                                 SetText(StatusStrip1, ToolStrip_MessageBar, "ready")
@@ -409,19 +407,19 @@ Partial Public Class Form1
                             SendINSTEONWrapper(EZSnsRFID.Text, 41, CShort((CLng(EZSnsRFRFCode.Value) And &HF00) / 256), "", 3)
                         Case 3      ' Group
                             UpdateProgress(48)
-                            SendINSTEONWrapper(EZSnsRFID.Text, 41, CShort(EZSnsRFGroup.Value), "", 3)
+                            SendINSTEONWrapper(EZSnsRFID.Text, 41, EZSnsRFGroup.Value, "", 3)
                         Case 4      ' On CMD1
                             UpdateProgress(60)
-                            SendINSTEONWrapper(EZSnsRFID.Text, 41, CShort(EZSnsRFOnCmd1.Value), "", 3)
+                            SendINSTEONWrapper(EZSnsRFID.Text, 41, EZSnsRFOnCmd1.Value, "", 3)
                         Case 5      ' On CMD2
                             UpdateProgress(72)
-                            SendINSTEONWrapper(EZSnsRFID.Text, 41, CShort(EZSnsRFOnCmd2.Value), "", 3)
+                            SendINSTEONWrapper(EZSnsRFID.Text, 41, EZSnsRFOnCmd2.Value, "", 3)
                         Case 6      ' Off CMD1
                             UpdateProgress(84)
-                            SendINSTEONWrapper(EZSnsRFID.Text, 41, CShort(EZSnsRFOffCmd1.Value), "", 3)
+                            SendINSTEONWrapper(EZSnsRFID.Text, 41, EZSnsRFOffCmd1.Value, "", 3)
                         Case 7      ' Off CMD2
                             UpdateProgress(0)
-                            SendINSTEONWrapper(EZSnsRFID.Text, 41, CShort(EZSnsRFOffCmd2.Value), "", 3)
+                            SendINSTEONWrapper(EZSnsRFID.Text, 41, EZSnsRFOffCmd2.Value, "", 3)
                             SetText(StatusStrip1, ToolStrip_MessageBar, "ready")
                     End Select
                     Exit Sub
@@ -592,23 +590,23 @@ Partial Public Class Form1
 
                         Case 1      ' Address
                             UpdateProgress(24)
-                            SendINSTEONWrapper(EZUIRTID.Text, 41, CShort(IRRecordAddress.Value), "", 3)
+                            SendINSTEONWrapper(EZUIRTID.Text, 41, IRRecordAddress.Value, "", 3)
 
                         Case 2      ' Command
                             UpdateProgress(48)
-                            SendINSTEONWrapper(EZUIRTID.Text, 41, CShort(IRRecordCommand.Value), "", 3)
+                            SendINSTEONWrapper(EZUIRTID.Text, 41, IRRecordCommand.Value, "", 3)
 
                         Case 3      ' Group
                             UpdateProgress(60)
-                            SendINSTEONWrapper(EZUIRTID.Text, 41, CShort(IRRecordGroup.Value), "", 3)
+                            SendINSTEONWrapper(EZUIRTID.Text, 41, IRRecordGroup.Value, "", 3)
 
                         Case 4      ' On CMD1
                             UpdateProgress(72)
-                            SendINSTEONWrapper(EZUIRTID.Text, 41, CShort(IRRecordCMD1.Value), "", 3)
+                            SendINSTEONWrapper(EZUIRTID.Text, 41, IRRecordCMD1.Value, "", 3)
 
                         Case 5      ' On CMD2
                             UpdateProgress(84)
-                            SendINSTEONWrapper(EZUIRTID.Text, 41, CShort(IRRecordCMD2.Value), "", 3)
+                            SendINSTEONWrapper(EZUIRTID.Text, 41, IRRecordCMD2.Value, "", 3)
                             SetText(StatusStrip1, ToolStrip_MessageBar, "ready")
                     End Select
                     Exit Sub ' we are done processing

@@ -305,9 +305,7 @@ Partial Public Class Form1
             Dim d As New SetUpdateLinkListBox(AddressOf UpdateLinkListBox)
             Me.Invoke(d, New Object() {localSyncData})
         Else
-            Dim linklist As Short = LinksList.Items.Count
-            Dim sync As String = localSyncData
-            LinksList.Items.Add(sync)
+            LinksList.Items.Add(localSyncData)
         End If
     End Sub
 
@@ -329,7 +327,7 @@ Partial Public Class Form1
         Dim DevNum1, DevNum2, DevNum3 As String
         Dim Gnum As String
         Dim LineOfText As String
-        Dim IndexB As Short
+        Dim DeviceIndex As Short
         Dim LineCounter, j As Short
         Dim CurrentLink As Short
         Dim LinkLineNumber, LineLength As Short
@@ -428,10 +426,10 @@ Partial Public Class Form1
                             End If
 
                             ' get ID number
-                            IndexB = LineOfText.IndexOf("Device:") + 8
-                            DevNum1 = LineOfText.Substring(IndexB, 2).Trim
-                            DevNum2 = LineOfText.Substring(IndexB + 3, 2).Trim
-                            DevNum3 = LineOfText.Substring(IndexB + 6, 2).Trim
+                            DeviceIndex = LineOfText.IndexOf("Device:") + 8
+                            DevNum1 = LineOfText.Substring(DeviceIndex, 2).Trim
+                            DevNum2 = LineOfText.Substring(DeviceIndex + 3, 2).Trim
+                            DevNum3 = LineOfText.Substring(DeviceIndex + 6, 2).Trim
 
                             ' get group number
                             GroupIndex = LineOfText.IndexOf("Group:") + 7
@@ -446,11 +444,11 @@ Partial Public Class Form1
                             ' Each field is parsed as hex and re-emitted as two upper-case digits,
                             ' so "a" becomes "0A". Non-hex text throws FormatException, which the
                             ' Catch below reports, and lines already written stay in the file.
-                            LineOfText = "<Link Rec=""" + RecordNumber.ToString + """  ID=""" + Hex$(Convert.ToInt32(DevNum1, 16)).PadLeft(2, CChar("0")) +
-                                        "." + Hex$(Convert.ToInt32(DevNum2, 16)).PadLeft(2, CChar("0")) + "." + Hex$(Convert.ToInt32(DevNum3, 16)).PadLeft(2, CChar("0")) + """  "
-                            LineOfText = LineOfText + "Grp=""" + Hex$(Convert.ToInt32(Gnum, 16)).PadLeft(2, CChar("0")) + """ " + CntrlFlag + " LD=""" + Hex$(Convert.ToInt32(DataNum1, 16)).PadLeft(2, CChar("0")) +
-                                              "-" + Hex$(Convert.ToInt32(DataNum2, 16)).PadLeft(2, CChar("0")) +
-                                              "-" + Hex$(Convert.ToInt32(DataNum3, 16)).PadLeft(2, CChar("0")) + """/>"
+                            LineOfText = "<Link Rec=""" + RecordNumber.ToString + """  ID=""" + Hex$(Convert.ToInt32(DevNum1, 16)).PadLeft(2, "0"c) +
+                                        "." + Hex$(Convert.ToInt32(DevNum2, 16)).PadLeft(2, "0"c) + "." + Hex$(Convert.ToInt32(DevNum3, 16)).PadLeft(2, "0"c) + """  "
+                            LineOfText = LineOfText + "Grp=""" + Hex$(Convert.ToInt32(Gnum, 16)).PadLeft(2, "0"c) + """ " + CntrlFlag + " LD=""" + Hex$(Convert.ToInt32(DataNum1, 16)).PadLeft(2, "0"c) +
+                                              "-" + Hex$(Convert.ToInt32(DataNum2, 16)).PadLeft(2, "0"c) +
+                                              "-" + Hex$(Convert.ToInt32(DataNum3, 16)).PadLeft(2, "0"c) + """/>"
 
                             sr.WriteLine(LineOfText)
                             j = j + 1
@@ -493,7 +491,7 @@ Partial Public Class Form1
 
     Private Sub btnAddSaved_Click(sender As System.Object, e As System.EventArgs) Handles btnAddSaved.Click
         Dim validateID As String = txtSaveDeviceID.Text
-        Dim validateparts() As String = validateID.Split(CChar("."))
+        Dim validateparts() As String = validateID.Split("."c)
         Dim wrongID As Boolean = False
         Dim savedparts() As String
         Dim newListItem As ListViewItem
