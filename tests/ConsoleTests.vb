@@ -1,5 +1,5 @@
 Public Class ConsoleTests
-    ' J6: the SndIns template written from the module ID, flags and command pair; sent, the module's
+    ' The SndIns template written from the module ID, flags and command pair; sent, the module's
     ' answer shows; Clear empties the template. The help shows at the first use only.
     <Fact>
     Public Sub TemplateSendsModuleCommand()
@@ -22,7 +22,7 @@ Public Class ConsoleTests
         form.Close()
     End Sub
 
-    ' J12: a macro for anytime and one for a sunset window added, listed, one deleted.
+    ' A macro for anytime and one for a sunset window added, listed, one deleted.
     <Fact>
     Public Sub MacrosAddListDelete()
         Dim form = StartOnBridge()
@@ -57,7 +57,7 @@ Public Class ConsoleTests
         form.Close()
     End Sub
 
-    ' J40: a message and its answer are listed; each Clear empties its list and restarts its count.
+    ' A message and its answer are listed; each Clear empties its list and restarts its count.
     <Fact>
     Public Sub TrafficListsAndClear()
         Dim form = StartOnBridge()
@@ -72,7 +72,7 @@ Public Class ConsoleTests
         form.Close()
     End Sub
 
-    ' J42: every help label shows its own help.
+    ' Every help label shows its own help.
     <Fact>
     Public Sub HelpLabelsShowHelp()
         Dim form = Start()

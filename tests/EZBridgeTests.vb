@@ -1,5 +1,5 @@
 Public Class EZBridgeTests
-    ' J1: connect shows the bridge's revision and toggles the button; a wrong address leaves "Connect".
+    ' Connect shows the bridge's revision and toggles the button; a wrong address leaves "Connect".
     <Fact>
     Public Sub ConnectAndDisconnect()
         Dim form = StartOnBridge()
@@ -14,7 +14,7 @@ Public Class EZBridgeTests
         form.Close()
     End Sub
 
-    ' J18, J19 over the EZBridge: the module's firmware, then an output toggled on.
+    ' Over the EZBridge: the module's firmware, then an output toggled on.
     <Fact>
     Public Sub EZIOFirmwareAndOutputThroughBridge()
         Dim form = StartOnBridge()
@@ -27,7 +27,7 @@ Public Class EZBridgeTests
         form.Close()
     End Sub
 
-    ' J41: a module that does not answer is retried, then given up with every state machine idle.
+    ' A module that does not answer is retried, then given up with every state machine idle.
     <Fact>
     Public Sub SilentModuleTimesOut()
         Dim form = StartOnBridge()
@@ -41,7 +41,7 @@ Public Class EZBridgeTests
         form.Close()
     End Sub
 
-    ' J3: Find EZBridge runs the finder and shows the address it wrote.
+    ' Find EZBridge runs the finder and shows the address it wrote.
     <Fact>
     Public Sub FindBridgeFillsAddress()
         StartHosts()
@@ -54,7 +54,7 @@ Public Class EZBridgeTests
         form.Close()
     End Sub
 
-    ' J4, J5: with logging on, the commands sent from the XML console and the answers are logged.
+    ' With logging on, the commands sent from the XML console and the answers are logged.
     <Fact>
     Public Sub XmlConsoleSendsEachCommandAndLogs()
         Dim form = StartOnBridge()
@@ -67,7 +67,7 @@ Public Class EZBridgeTests
         form.Close()
     End Sub
 
-    ' J7, J9: passwords must match; once security is on, a settings command without the password is
+    ' Passwords must match; once security is on, a settings command without the password is
     ' refused, other commands are not, and Set security unticked with the password turns it off.
     <Fact>
     Public Sub SecurityAndSettingsCommands()
@@ -101,7 +101,7 @@ Public Class EZBridgeTests
         form.Close()
     End Sub
 
-    ' J8: an address in the geocoder's file gives its latitude and longitude; another gives none.
+    ' An address in the geocoder's file gives its latitude and longitude; another gives none.
     <Fact>
     Public Sub LookupLatitudeLongitude()
         StartHosts()
@@ -126,7 +126,7 @@ Public Class EZBridgeTests
         form.Close()
     End Sub
 
-    ' J11: two timers added and listed, one deleted by its record number.
+    ' Two timers added and listed, one deleted by its record number.
     <Fact>
     Public Sub BridgeTimersAddListDelete()
         Dim form = StartOnBridge()
@@ -158,7 +158,7 @@ Public Class EZBridgeTests
 End Class
 
 Public Class EZBridgeFileTests
-    ' J10: the chosen .bin file is uploaded to the bridge's FTP service and the connection closed.
+    ' The chosen .bin file is uploaded to the bridge's FTP service and the connection closed.
     <Fact>
     Public Sub UpgradeUploadsImage()
         Dim form = StartOnBridge()
@@ -177,7 +177,7 @@ Public Class EZBridgeFileTests
         form.Close()
     End Sub
 
-    ' J5: a command file is opened into the send box, and the send box saved to a file.
+    ' A command file is opened into the send box, and the send box saved to a file.
     <Fact>
     Public Sub XmlConsoleOpensAndSavesCommandFiles()
         Dim form = Start()

@@ -19,7 +19,7 @@ Public Class EZIOTests
         InsteonModules.Answer("11.22.33", &H29, value)
     End Sub
 
-    ' J17: each model sets its controls and picture and is remembered.
+    ' Each model sets its controls and picture and is remembered.
     <Fact>
     Public Sub ModelChoiceSetsControls()
         Dim form = Start()
@@ -42,7 +42,7 @@ Public Class EZIOTests
         form.Close()
     End Sub
 
-    ' J19, J20: all on, all off, a hex value on the port; inputs, sensor and both analog values read.
+    ' All on, all off, a hex value on the port; inputs, sensor and both analog values read.
     <Fact>
     Public Sub OutputsAndInputs()
         Dim form = OnBridgeWithEZIO(1)
@@ -75,7 +75,7 @@ Public Class EZIOTests
         form.Close()
     End Sub
 
-    ' J21: eight output timers stored and read back; the 2x4 handles only its two.
+    ' Eight output timers stored and read back; the 2x4 handles only its two.
     <Fact>
     Public Sub OutputTimersRoundTrip()
         Dim form = OnBridgeWithEZIO(0)
@@ -102,7 +102,7 @@ Public Class EZIOTests
         form.Close()
     End Sub
 
-    ' J22: 1-Wire and analog alarm limits stored and read back; analog limits take 10-bit values,
+    ' 1-Wire and analog alarm limits stored and read back; analog limits take 10-bit values,
     ' kept as low byte then high byte; the 2x4 lists only the analog inputs.
     <Fact>
     Public Sub InputAlarmsRoundTrip()
@@ -151,7 +151,7 @@ Public Class EZIOTests
         form.Close()
     End Sub
 
-    ' J23: the behaviour of input 3 is set, cleared on screen and read back; only its own bit changes.
+    ' The behaviour of input 3 is set, cleared on screen and read back; only its own bit changes.
     <Fact>
     Public Sub GroupBehaviourRoundTrip()
         Dim form = OnBridgeWithEZIO(3)
@@ -185,7 +185,7 @@ Public Class EZIOTests
         form.Close()
     End Sub
 
-    ' J24: the configuration byte round trip; make permanent and restore defaults ask first.
+    ' The configuration byte round trip; make permanent and restore defaults ask first.
     <Fact>
     Public Sub ConfigurationByteAndCommands()
         Dim form = OnBridgeWithEZIO(0)

@@ -11,7 +11,7 @@ Public Class EZRainTests
         Return CType(Ctl(form, "Numeric_Zone" & n), NumericUpDown)
     End Function
 
-    ' J25, J26: firmware; every zone and program button sends its command and toggles its caption.
+    ' Firmware; every zone and program button sends its command and toggles its caption.
     <Fact>
     Public Sub ZoneAndProgramButtons()
         Dim form = Start()
@@ -45,7 +45,7 @@ Public Class EZRainTests
         form.Close()
     End Sub
 
-    ' J27: run times stored for program 1 and program 2 come back, each from its own addresses.
+    ' Run times stored for program 1 and program 2 come back, each from its own addresses.
     <Fact>
     Public Sub ZoneRunTimesPerProgram()
         Dim form = OnBridgeWithEZRain()
@@ -79,7 +79,7 @@ Public Class EZRainTests
         form.Close()
     End Sub
 
-    ' J28: restore defaults asks first; the configuration buttons send their commands.
+    ' Restore defaults asks first; the configuration buttons send their commands.
     <Fact>
     Public Sub ConfigurationCommands()
         Dim form = OnBridgeWithEZRain()

@@ -1,5 +1,5 @@
 Public Class FormTests
-    ' J0: values written by one Form1 come back in the next; the clock labels run.
+    ' Values written by one Form1 come back in the next; the clock labels run.
     <Fact>
     Public Sub SettingsComeBackAtNextStart()
         Dim form = Start()
@@ -19,7 +19,7 @@ Public Class FormTests
         form.Close()
     End Sub
 
-    ' J33: a good ID is added and saved, a malformed one refused; a column click sorts; a double-click
+    ' A good ID is added and saved, a malformed one refused; a column click sorts; a double-click
     ' on a module ID field picks a saved ID.
     <Fact>
     Public Sub SavedIDsAddRefuseAndSort()

@@ -1,5 +1,5 @@
 Public Class PLCTests
-    ' J2, J13: connect to the PLC through CreateObject; set its clock from the PC, read clock and firmware back.
+    ' Connect to the PLC through CreateObject; set its clock from the PC, read clock and firmware back.
     <Fact>
     Public Sub ConnectClockAndFirmware()
         Dim form = StartOnPLC()
@@ -15,7 +15,7 @@ Public Class PLCTests
         form.Close()
     End Sub
 
-    ' J14, J13: a location needs both values; once set, sunrise, sunset and lat/long come back for it.
+    ' A location needs both values; once set, sunrise, sunset and lat/long come back for it.
     <Fact>
     Public Sub LocationSunriseSunset()
         Dim form = StartOnPLC()
@@ -36,7 +36,7 @@ Public Class PLCTests
         form.Close()
     End Sub
 
-    ' J16, J15: timers of two device types added, listed, one deleted; the core app download clears them.
+    ' Timers of two device types added, listed, one deleted; the core app download clears them.
     <Fact>
     Public Sub TimersAndCoreAppDownload()
         Dim form = StartOnPLC()
@@ -67,7 +67,7 @@ Public Class PLCTests
         form.Close()
     End Sub
 
-    ' J18, J19 and J41 over the PLC: firmware, an output, then a silent module ends in a hard reset.
+    ' Over the PLC: firmware, an output, then a silent module ends in a hard reset.
     <Fact>
     Public Sub ModuleJobsAndTimeoutThroughPLC()
         Dim form = StartOnPLC()

@@ -23,7 +23,7 @@ Public Class RFTests
         Return InsteonModules.Answer(id, &H2B, address)
     End Function
 
-    ' J34, J35: code record 3 written with in use, link, 2.5 s, house C unit 7, group and commands,
+    ' Code record 3 written with in use, link, 2.5 s, house C unit 7, group and commands,
     ' cleared on screen and read back; record 4 stays empty. The control byte holds in use, link and
     ' the timer in half seconds; the house/unit byte the two X10 codes.
     <Fact>
@@ -66,7 +66,7 @@ Public Class RFTests
         form.Close()
     End Sub
 
-    ' J36, J37: units 1, 9 and 16 of house B's filter written; house A then B read back; the last
+    ' Units 1, 9 and 16 of house B's filter written; house A then B read back; the last
     ' unit activated shown; the factory restore asks first and ends ready.
     <Fact>
     Public Sub EZX10RFFilterLastUnitAndRestore()
@@ -102,7 +102,7 @@ Public Class RFTests
         form.Close()
     End Sub
 
-    ' J38 over the PLC: an RF code record with the 12-bit code 564 (low byte, then the high nibble)
+    ' Over the PLC: an RF code record with the 12-bit code 564 (low byte, then the high nibble)
     ' written and read back; the last RF code shown; the reset asks first and ends ready.
     <Fact>
     Public Sub EZSnsRFRecordThroughPLC()
@@ -136,7 +136,7 @@ Public Class RFTests
         form.Close()
     End Sub
 
-    ' J39: an IR record (NEC, toggle, address, command) and the house code round trips; the type and
+    ' An IR record (NEC, toggle, address, command) and the house code round trips; the type and
     ' flag bits share the control byte, the house code is the high nibble at address 4. The reset
     ' ends ready.
     <Fact>
