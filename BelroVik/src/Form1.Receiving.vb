@@ -75,12 +75,11 @@ Partial Public Class Form1
                     End If
 
                     ' Timer and macro lists can span several reads, so each chunk is appended
-                    ' here. GetRevision and InsStdMsg are parsed only from the current chunk in
-                    ' receivedChunk.
+                    ' here. GetRevision and InsStdMsg are parsed only from the current chunk.
                     receivestring = receivestring & receivedChunk
 
-                    ' Each pass handles one response and then cuts it from receivedChunk. The loop ends
-                    ' when no closing tag is left in the chunk.
+                    ' Each pass handles one response and then cuts it from the chunk. The loop
+                    ' ends when no closing tag is left in the chunk.
                     While InStr(receivedChunk, "</Response>", CompareMethod.Text) > 0
                         ' ">Revision" is 9 characters, so the offset of 10 also skips the
                         ' character that follows it. The revision text ends before
