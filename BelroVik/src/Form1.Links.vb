@@ -39,7 +39,6 @@ Partial Public Class Form1
 
     Private Sub UpgradeModule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpgradeModule.Click
         Dim file As New OpenFileDialog
-        Dim myWebClient As New Net.WebClient
         file.InitialDirectory = "c:\"
         file.Filter = "ezbridge upgrade file (*.bin)|*.bin"
         file.FilterIndex = 1
