@@ -118,10 +118,17 @@ Partial Public Class Form1
             HLInputAlarm.Maximum = 1023
         End If
     End Sub
+    ''' <summary>
+    ''' True on the 2x4 and 6I, whose alarm list holds only "Analog 1" and "Analog 2".
+    ''' </summary>
+    Private Function AlarmListHasNoOneWire() As Boolean
+        Return EZIOState.SelectedDevice = EZIODevices.EZIO2X4 Or EZIOState.SelectedDevice = EZIODevices.EZIO6I
+    End Function
+
     Private Sub InputAlarm_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InputAlarm.SelectedIndexChanged
         ' The 2x4 and 6I lists hold only analog entries, so they always get analog limits; on other
         ' models index 0 gets the 1-Wire limits.
-        If EZIOState.SelectedDevice = EZIODevices.EZIO2X4 Or EZIOState.SelectedDevice = EZIODevices.EZIO6I Then
+        If AlarmListHasNoOneWire() Then
             AnalogLimits()
         Else
             If InputAlarm.SelectedIndex = 0 Then
@@ -448,7 +455,7 @@ Partial Public Class Form1
         ' The 2x4 and 6I lists have no 1-Wire entry, so their index is shifted up one to reach the
         ' shared cases below: "Analog 1" at index 0 becomes case 1, address 18. Every other model's
         ' index is used as is, so there index 0 always goes to the 1-Wire case.
-        If EZIOState.SelectedDevice = EZIODevices.EZIO2X4 Or EZIOState.SelectedDevice = EZIODevices.EZIO6I Then AlarmSelection += 1
+        If AlarmListHasNoOneWire() Then AlarmSelection += 1
         DisableAllStateMachines()
         EZIOState.EZIOActive = True
         Select Case AlarmSelection
@@ -541,7 +548,7 @@ Partial Public Class Form1
         Dim AlarmSelection = InputAlarm.SelectedIndex
         ' Same shift as in SetInputAlarm_Click: on the 2x4 and 6I, index 0 ("Analog 1") becomes
         ' case 1 and index 1 becomes case 2.
-        If EZIOState.SelectedDevice = EZIODevices.EZIO2X4 Or EZIOState.SelectedDevice = EZIODevices.EZIO6I Then AlarmSelection += 1
+        If AlarmListHasNoOneWire() Then AlarmSelection += 1
         DisableAllStateMachines()
         EZIOState.EZIOActive = True
         Select Case AlarmSelection
